@@ -1,0 +1,49 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TextBox161 As System.Windows.Forms.TextBox
+    Friend WithEvents Label121 As System.Windows.Forms.Label
+    Friend WithEvents Label118 As System.Windows.Forms.Label
+    Friend WithEvents Panel15 As System.Windows.Forms.Panel
+    Friend WithEvents TextBox156 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox155 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox154 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox153 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox152 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox151 As System.Windows.Forms.TextBox
+    Friend WithEvents Label116 As System.Windows.Forms.Label
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents Text16 As System.Windows.Forms.TextBox
+    Friend WithEvents Text4 As System.Windows.Forms.TextBox
+    Friend WithEvents Text3 As System.Windows.Forms.TextBox
+    Friend WithEvents Text2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text5 As System.Windows.Forms.TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents Combo1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Picture2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Picture3 As System.Windows.Forms.PictureBox
+    Friend WithEvents Picture4 As System.Windows.Forms.PictureBox
+    Friend WithEvents Picture5 As System.Windows.Forms.PictureBox
+    Friend WithEvents Picture7 As System.Windows.Forms.PictureBox
+    Friend WithEvents Picture6 As System.Windows.Forms.PictureBox
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents Label117 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox51 As System.Windows.Forms.ComboBox
+    Friend WithEvents Text9 As System.Windows.Forms.TextBox
+    Friend WithEvents Text8 As System.Windows.Forms.TextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents Text14 As System.Windows.Forms.TextBox
+    Friend WithEvents Text10 As System.Windows.Forms.TextBox
+    Friend WithEvents Text12 As System.Windows.Forms.TextBox
+    Friend WithEvents Text15 As System.Windows.Forms.TextBox
+    Friend WithEvents Text11 As System.Windows.Forms.TextBox
+    Friend WithEvents Text13 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox101 As System.Windows.Forms.GroupBox
+End Class
