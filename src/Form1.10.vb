@@ -4,7 +4,7 @@ Imports System.Drawing.Printing
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' A nonzero indexchange means a selection changed since the last save, so closing is
         ' cancelled and Form5 is shown instead of the form being disposed.
         If indexchange > 0 Then
@@ -15,7 +15,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo91.SelectedIndexChanged, Combo92.SelectedIndexChanged, Combo93.SelectedIndexChanged
         ' Any selection change marks the form as modified, even if the same item is reselected.
         indexchange = 1
     End Sub
@@ -184,25 +184,25 @@ Partial Public Class Form1
         initial_image()
     End Sub
 
-    Private Sub RunToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RunToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RunToolStripMenuItem.Click
         TabControl1.SelectedIndex = 0
     End Sub
 
-    Private Sub Form1_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form1_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
         ' The size caps scale with dpiRATIO; at 1.25 the limits become 817.5 by 1080.
         If Me.Height > 654 * dpiRATIO Then Me.Height = 654 * dpiRATIO
         If Me.Width > 864 * dpiRATIO Then Me.Width = 864 * dpiRATIO
     End Sub
 
-    Private Sub AboutToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub AboutToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AboutToolStripMenuItem1.Click
         FormAbout.ShowDialog(Me)
     End Sub
 
-    Private Sub ToolStripMenuItem2_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ToolStripMenuItem2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripMenuItem2.Click
         Process.Start("http://secure.vendor.example/product/download.php?isbn=520080616M")
     End Sub
 
-    Private Sub CheckForUpdateToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CheckForUpdateToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CheckForUpdateToolStripMenuItem.Click
         ' The flag is set before the call so VersionCheck can tell that the check was requested
         ' from the menu.
         CheckUpdate = 1

@@ -4,7 +4,26 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
 #Region "  Private Variables for Graphics  "
+    Public Sub New()
+        ' The designer's property settings already fire handlers that call initial_image, so the
+        ' pens, cap and fonts it draws with are made before InitializeComponent.
+        dashs1 = New Single() {4, 2}
+        gridPen = New Pen(Color.Gray, 1)
+        arrowPen = New Pen(Color.Blue, 1)
+        arrowPen2 = New Pen(Color.Navy, 2)
+        arrowcap = New AdjustableArrowCap(3, 3)
+        textfont = New Font("Microsoft Sans Serif", 9, FontStyle.Bold)
+        textfont2 = New Font("Microsoft Sans Serif", 7, FontStyle.Bold)
+        textfont3 = New Font("Microsoft Sans Serif", 9, FontStyle.Bold)
+        appPath = IO.Path.GetDirectoryName(GetType(Form1).Assembly.Location)
+        PrVersion = GetType(Form1).Assembly.GetName().Version.ToString(3)
+        InitializeComponent()
+    End Sub
 
+    Private Sub TabControl1_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles TabControl1.DrawItem
+        Dim tabRect As Rectangle = TabControl1.GetTabRect(e.Index)
+        TextRenderer.DrawText(e.Graphics, TabControl1.TabPages(e.Index).Text, TabControl1.Font, tabRect, SystemColors.ControlText, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+    End Sub
 #End Region
 
     ''' <summary>
@@ -575,26 +594,26 @@ Partial Public Class Form1
     ''' <summary>
     ''' These handlers copy each report header entry into its field each time the text changes.
     ''' </summary>
-    Private Sub tb91_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub tb91_TextChanged(sender As System.Object, e As System.EventArgs) Handles tb91.TextChanged
         prep9 = tb91.Text
     End Sub
-    Private Sub tb95_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub tb95_TextChanged(sender As System.Object, e As System.EventArgs) Handles tb95.TextChanged
         pro9 = tb95.Text
     End Sub
 
-    Private Sub tb92_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub tb92_TextChanged(sender As System.Object, e As System.EventArgs) Handles tb92.TextChanged
         phn9 = tb92.Text
     End Sub
 
-    Private Sub tb96_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub tb96_TextChanged(sender As System.Object, e As System.EventArgs) Handles tb96.TextChanged
         comp9 = tb96.Text
     End Sub
 
-    Private Sub tb93_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub tb93_TextChanged(sender As System.Object, e As System.EventArgs) Handles tb93.TextChanged
         email9 = tb93.Text
     End Sub
 
-    Private Sub Combo91_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub Combo91_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles Combo91.SelectedIndexChanged
         SDCat = Combo91.Text
     End Sub
 

@@ -9,7 +9,7 @@ Partial Public Class Form1
     ''' also runs in the same call. For example, "ACI 318-05" with "Adhesive" selected moves code to
     ''' "ACI 318-11", and the -11 block then relabels the form and rebuilds Combo93.
     ''' </summary>
-    Private Sub Combo92_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Combo92_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo92.SelectedIndexChanged
         code = Combo92.Text
 
         ' The bold font is applied on every edition change, whatever edition is chosen.
@@ -228,11 +228,11 @@ Partial Public Class Form1
         If CheckBox131.Checked = True Then PostCr = "Yes"
         If CheckBox131.Checked = False Then PostCr = "No"
     End Sub
-    Private Sub CheckBox132_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox132_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox132.CheckedChanged
         If CheckBox132.Checked = True Then PostTr = "Yes"
         If CheckBox132.Checked = False Then PostTr = "No"
     End Sub
-    Private Sub RadioButton144_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton144_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton144.CheckedChanged
         If RadioButton144.Checked = True Then
             ' Setting Text from a number relies on implicit conversion. These writes fire the
             ' TextBox141/142 handlers, but those store values only while RadioButton146 is
@@ -242,7 +242,7 @@ Partial Public Class Form1
             TextBox141.Enabled = False : TextBox142.Enabled = False
         End If
     End Sub
-    Private Sub RadioButton145_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton145_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton145.CheckedChanged
         If RadioButton145.Checked = True Then
             bondcat = 2 : TextBox141.Text = 1000 : TextBox142.Text = 300
             tuncrCode = 1000 : tcrCode = 300
@@ -255,7 +255,7 @@ Partial Public Class Form1
     ''' becomes 3 only through the two text handlers, that is, when a box's text actually changes
     ''' while this button is checked.
     ''' </summary>
-    Private Sub RadioButton146_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton146_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton146.CheckedChanged
         If Title <> "Quick Anchor v3 Free Edition" Then
             If RadioButton146.Checked = True Then
                 If tuncrp <> 0 Then TextBox141.Text = tuncrp
@@ -268,7 +268,7 @@ Partial Public Class Form1
     ''' Values are kept only while Custom is checked and outside the free edition. This lets the
     ''' fixed values written by the other bond buttons pass through without touching tuncrp.
     ''' </summary>
-    Private Sub TextBox141_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox141_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox141.TextChanged
         If Title <> "Quick Anchor v3 Free Edition" Then
             If RadioButton146.Checked = True Then
                 bondcat = 3
@@ -276,7 +276,7 @@ Partial Public Class Form1
             End If
         End If
     End Sub
-    Private Sub TextBox142_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox142_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox142.TextChanged
         If Title <> "Quick Anchor v3 Free Edition" Then
             If RadioButton146.Checked = True Then
                 bondcat = 3

@@ -9,7 +9,7 @@ Partial Public Class Form1
     ''' On Error Resume Next any failing step, including the load, is skipped and the rest still
     ''' runs.
     ''' </summary>
-    Sub OpenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub OpenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
         On Error Resume Next
 
         Dim ifopen As Integer = 0
@@ -317,7 +317,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Dialog opens at the last directory and file name when known; mode 2 save.
     ''' </summary>
-    Sub SaveAsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub SaveAsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
         TabControl1.SelectedIndex = 0
 
         On Error Resume Next
@@ -337,7 +337,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Public Sub SaveToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub SaveToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveToolStripMenuItem.Click
         Dim ifsaveas As Integer = 0
 
         ' The defaults file is never the target of a plain Save; clearing the path forces the
@@ -393,7 +393,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' With unsaved changes Form5 is shown instead of closing.
     ''' </summary>
-    Private Sub ExitToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
 
         If indexchange > 0 Then
             Form5.Show()
@@ -422,7 +422,7 @@ Partial Public Class Form1
         indexchange = 1
     End Sub
 
-    Private Sub CheckForSplittingFailureToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CheckForSplittingFailureToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckForSplittingFailureToolStripMenuItem.Click
 
         Splitting.ShowDialog(Me)
 

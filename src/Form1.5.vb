@@ -9,7 +9,7 @@ Partial Public Class Form1
     ''' Reads and validates all inputs, sets code-dependent factors, runs the iteration, then writes
     ''' the detailed and simple PDF reports.
     ''' </summary>
-    Private Sub RunToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub RunToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles RunToolStripMenuItem1.Click
         Dim q As Integer
         Dim fcInput As Object
         Dim futaInput As Object

@@ -51,7 +51,7 @@ Partial Public Class Form1
             Return False
         End Try
     End Function
-    Public Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error Resume Next
         Title = "Quick Anchor v3"
 

@@ -35,7 +35,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Panel13_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub Panel13_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel13.Paint
         Dim g As Graphics = e.Graphics
         Dim fntAth As New Font("Microsoft Sans Serif", 10, FontStyle.Regular)
         Dim fntAth_SMALL As New Font("Microsoft Sans Serif", 8, FontStyle.Regular)
@@ -62,7 +62,7 @@ Partial Public Class Form1
         
     End Sub
 
-    Private Sub Panel14_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub Panel14_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel14.Paint
         Dim g As Graphics = e.Graphics
         Dim fntSym As New Font("Symbol", 12, FontStyle.Regular)
         Dim fntAth_SMALL As New Font("Microsoft Sans Serif", 8, FontStyle.Regular)

@@ -308,7 +308,7 @@ Module PublicFunctions
 
                 If filelabel = "PKCP" Then kcp = Val(Mid(dat, 40, 60))
                 If filelabel = "PCHI" Then CHIcnp = Val(Mid(dat, 40, 60))
-                If filelabel = "PCAC" Then cac = Val(Mid(dat, 40, 60))
+                If filelabel = "PCAC" Then cacp = Val(Mid(dat, 40, 60))
 
                 If filelabel = "PNPP" Then Tpp = Val(Mid(dat, 40, 60))
 
