@@ -39,9 +39,9 @@ Partial Module ConcShNew
         ' ca1.
         If NLine2 > 1 And A_rec > 1.5 * ca1_per * (1.5 * ca1_per * ((NLine2 - 2) * 2 + 2) + Min(CA21, 1.5 * ca1_per) + Min(CA22, 1.5 * ca1_per)) Then A_rec = 1.5 * ca1_per * (1.5 * ca1_per * ((NLine2 - 2) * 2 + 2) + Min(CA21, 1.5 * ca1_per) + Min(CA22, 1.5 * ca1_per))
 
-        ' If CB is above 6 with PostTr "Yes", neither line runs and Le keeps its earlier value.
-        If CB < 6 Or PostTr = "No" Then Le = Min(H, 8 * D)
-        If CB = 6 And PostTr = "Yes" Then Le = 2 * D
+        ' indexb 6 is the expansion anchor; with a separate distance sleeve (PostTr "Yes") le is 2da.
+        If indexb < 6 Or PostTr = "No" Then Le = Min(H, 8 * D)
+        If indexb = 6 And PostTr = "Yes" Then Le = 2 * D
 
         If indexb < 4 And welded = "YES" And D623 = "YES" And S2 >= 2.5 Then
             ' Dividing by 1000 turns pounds into kips for inputs in psi and inches.
@@ -148,8 +148,8 @@ Partial Module ConcShNew
 
             If NLine1 > 1 And A_rec > 1.5 * ca1_par1 * (1.5 * ca1_par1 * ((NLine1 - 2) * 2 + 2) + Min(pca21, 1.5 * ca1_par1) + Min(pca22, 1.5 * ca1_par1)) Then A_rec = 1.5 * ca1_par1 * (1.5 * ca1_par1 * ((NLine1 - 2) * 2 + 2) + Min(pca21, 1.5 * ca1_par1) + Min(pca22, 1.5 * ca1_par1))
 
-            If CB < 6 Or PostTr = "No" Then Le = Min(H, 8 * D)
-            If CB = 6 And PostTr = "Yes" Then Le = 2 * D
+            If indexb < 6 Or PostTr = "No" Then Le = Min(H, 8 * D)
+            If indexb = 6 And PostTr = "Yes" Then Le = 2 * D
 
             If indexb < 4 And welded = "YES" And D623 = "YES" And minS >= 2.5 Then
                 Vcb1par = 8 * ((Le / D) ^ 0.2) * (D ^ 0.5) * lamba * (Fc ^ 0.5) * ((ca1_par1) ^ 1.5) / 1000
