@@ -151,8 +151,8 @@ Public Module PlateCalculations
         End If
         ' Loads about the plate centre
         Dim target As Double() = {nu, mux - nu * yl, muy - nu * xl}
-        Dim fc As Double = Fc / 1000
-        Dim scale As Double = fc * PLX * PLY
+        Dim fcKsi As Double = Fc / 1000
+        Dim scale As Double = fcKsi * PLX * PLY
         ' Unknowns: strain at the centre and at the top and right plate edges' offsets
         Dim Ec As Double = 57 * Math.Sqrt(Fc)
         Dim u As Double() = {nu / (Ec * PLX * PLY), -target(1) / (Ec * PLX * PLY ^ 3 / 12) * PLY / 2, -target(2) / (Ec * PLY * PLX ^ 3 / 12) * PLX / 2}
@@ -223,9 +223,9 @@ Public Module PlateCalculations
 
     ''' <summary>Concrete stress (ksi, compression positive) at a compressive strain.</summary>
     Private Function ConcreteStress(ByVal strain As Double) As Double
-        Dim fc As Double = Fc / 1000
-        If strain <= epsc0 Then Return fc * (2 * strain / epsc0 - (strain / epsc0) ^ 2)
-        Return fc * Math.Max(1 - 0.15 * (strain - epsc0) / (epscu - epsc0), 0)
+        Dim fcKsi As Double = Fc / 1000
+        If strain <= epsc0 Then Return fcKsi * (2 * strain / epsc0 - (strain / epsc0) ^ 2)
+        Return fcKsi * Math.Max(1 - 0.15 * (strain - epsc0) / (epscu - epsc0), 0)
     End Function
 
     ''' <summary>Internal minus applied resultants, scaled; fills forces (anchor tensions, kips) when given.</summary>

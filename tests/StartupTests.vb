@@ -1,9 +1,11 @@
 <Collection("GUI")>
 Public Class StartupTests
     <Fact>
-    Public Sub MainFormStartsAsFreeEditionAndDrawsTheLayout()
+    Public Sub StartsAsFreeEditionWithDefaultsAndDrawsTheLayout()
         Gui.Run(Sub()
                     Dim f = Gui.MainForm()
+                    ' the start-up update check finds no server and says nothing
+                    Assert.Empty(Gui.Messages)
                     Assert.Equal(Title, f.Text)
                     Assert.EndsWith(" v3 Free Edition", f.Text)
                     Assert.Equal("Security key not found. Program will run as free edition.", ErrorMsg)
@@ -12,10 +14,8 @@ Public Class StartupTests
                     Assert.False(f.UpgradeLicenseKeyToolStripMenuItem.Enabled)
                     Assert.Equal("4000", f.Text6.Text)
                     Assert.False(f.Text6.Enabled)
-                    Assert.Equal("ACI 318-11", f.Combo92.Text)
-                    Assert.Equal("C or higher", f.Combo91.Text)
-                    Assert.Equal("ACI 318 Section 9.2", f.Combo93.Text)
-                    ' the anchor layout: anchors drawn in black on the plan
+                    Assert.Equal({"C or higher", "ACI 318-11", "ACI 318 Section 9.2"}, {f.Combo91.Text, f.Combo92.Text, f.Combo93.Text})
+                    ' the anchor layout: numbered anchors drawn in black on the plan
                     Dim plan As Bitmap = f.PictureBox1.Image
                     Dim black = 0
                     For x = 0 To plan.Width - 1 Step 2
@@ -25,5 +25,23 @@ Public Class StartupTests
                     Next
                     Assert.True(black > 20)
                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DefaultInputInTheProgramFolderIsLoadedAtStart()
+        Dim file = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Form1).Assembly.Location), "DefaultInput.txt")
+        Try
+            Gui.Run(Sub()
+                        Dim f = Gui.MainForm()
+                        SetInputs(f, "Combo92", "ACI 318-08", "Text12", "7.5")
+                        f.SaveAsDefaultToolStripMenuItem.PerformClick()
+                        f = Gui.MainForm()
+                        Assert.Equal("ACI 318-08", code)
+                        Assert.Equal("7.5", f.Text12.Text)
+                        Assert.Equal(0, indexchange)
+                    End Sub)
+        Finally
+            IO.File.Delete(file)
+        End Try
     End Sub
 End Class
