@@ -2,7 +2,7 @@
 ''' Results of shear_torsion for one load direction. Each call overwrites them, so read them before
 ''' the next direction is run.
 ''' </summary>
-Public Module ConcShNew
+Partial Public Module ConcShNew
     Public V_applied As Single
     Public Vx_max_temp As Single
     Public Vx_max_tempx As Single
