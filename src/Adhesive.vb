@@ -126,14 +126,6 @@ Public Module Adhesive
         Output.simp_regsubreg(simpdoc, simppage, simp_gfx, seismic & "ϕN", subscript)
         Output.simp_reg(simpdoc, simppage, simp_gfx, "= " & Format(Ta, "############0.00") & " kips")
         Output.simp_NewLine(simpdoc, simppage, simp_gfx)
-
-        If SDCat = "C or higher" And (code = "ACI 318-11" Or code = "ACI 318-14") And T_anchors_seis > 0.2 Then
-            util_duct(4) = -T_anchors / Na
-            Output.reg(doc, page, gfx, "Strength utiliztion ratio [for preventing brittle failure of anchors, see " & secD3342 & " and " & secD3343a & "]:")
-            Output.NewLine(doc, page, gfx, 1)
-            Output.shift_x(100)
-            Output.reg(doc, page, gfx, " = Applied load / Nominal bond strength = " & Format(util_duct(4), "#####0.00"))
-            Output.NewLine(doc, page, gfx, 2)
-        End If
+        TensionUtilisation(doc, 4, Na, "bond")
     End Sub
 End Module

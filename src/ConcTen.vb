@@ -52,7 +52,7 @@ Partial Public Module ConcTen
             Output.NewLine(doc, page, gfx, 2)
             Output.simp_reg(simpdoc, simppage, simp_gfx, "Anchor reinforcement for tension is provided. Design strength = " & Format(Tcb, "############0.00") & " kips")
             Output.simp_NewLine(simpdoc, simppage, simp_gfx)
-            TensionUtilisation(doc, Tcb529 / 0.75)
+            TensionUtilisation(doc, 2, Tcb529 / 0.75, "concrete")
             Exit Sub
         End If
 
@@ -185,17 +185,17 @@ Partial Public Module ConcTen
         Output.simp_regsubreg(simpdoc, simppage, simp_gfx, seismic & "ϕN", subscript)
         Output.simp_reg(simpdoc, simppage, simp_gfx, If(unqualified, "could not be determined (anchor not qualified for cracked concrete)", "= " & Format(Tcb, "############0.00") & " kips"))
         Output.simp_NewLine(simpdoc, simppage, simp_gfx)
-        TensionUtilisation(doc, Ncb)
+        TensionUtilisation(doc, 2, Ncb, "concrete")
     End Sub
 
-    ''' <summary>Applied tension over the nominal strength, for ACI 318-11/14 in SDC C or higher.</summary>
-    Private Sub TensionUtilisation(ByRef doc As Object, ByVal nominal As Double)
+    ''' <summary>Applied tension over the nominal strength into util_duct(index), for ACI 318-11/14 in SDC C or higher.</summary>
+    Friend Sub TensionUtilisation(ByRef doc As Object, ByVal index As Integer, ByVal nominal As Double, ByVal strength As String)
         If Not (SDCat = "C or higher" And (code = "ACI 318-11" Or code = "ACI 318-14") And T_anchors_seis > 0.2) Then Exit Sub
-        util_duct(2) = -T_anchors / nominal
+        util_duct(index) = -T_anchors / nominal
         Output.reg(doc, page, gfx, "Strength utiliztion ratio [for preventing brittle failure of anchors, see " & secD3342 & " and " & secD3343a & "]:")
         Output.NewLine(doc, page, gfx, 1)
         Output.shift_x(100)
-        Output.reg(doc, page, gfx, " = Applied load / Nominal concrete strength = " & Format(util_duct(2), "#####0.00"))
+        Output.reg(doc, page, gfx, " = Applied load / Nominal " & strength & " strength = " & Format(util_duct(index), "#####0.00"))
         Output.NewLine(doc, page, gfx, 2)
     End Sub
 

@@ -156,7 +156,7 @@ Public Module PlateCalculations
         ' Unknowns: strain at the centre and at the top and right plate edges' offsets
         Dim Ec As Double = 57 * Math.Sqrt(Fc)
         Dim u As Double() = {nu / (Ec * PLX * PLY), -target(1) / (Ec * PLX * PLY ^ 3 / 12) * PLY / 2, -target(2) / (Ec * PLY * PLX ^ 3 / 12) * PLX / 2}
-        Dim r As Double() = Residual(u, target, scale, forces)
+        Dim r As Double() = Residual(u, target, scale, Nothing)
         Dim damping As Double = 0.001
         For iteration As Integer = 1 To 300
             If Norm(r) < 0.000001 Then Exit For
@@ -194,7 +194,7 @@ Public Module PlateCalculations
                 Dim un As Double() = {u(0) + du(0), u(1) + du(1), u(2) + du(2)}
                 Dim rn As Double() = Residual(un, target, scale, Nothing)
                 If Norm(rn) < Norm(r) Then
-                    u = un : r = Residual(u, target, scale, forces)
+                    u = un : r = rn
                     damping = Math.Max(damping / 10, 0.0000000001)
                     accepted = True
                     Exit For
@@ -212,6 +212,7 @@ Public Module PlateCalculations
             Next
         Next
         If -worst > epscu Then Return Abort("The concrete under the base plate would be strained beyond its crushing strain (" & epscu & "). Please increase the base plate size or reduce the loads.")
+        Residual(u, target, scale, forces)
         Return forces
     End Function
 
