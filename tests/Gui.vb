@@ -41,6 +41,10 @@ Public Module Gui
     ''' <summary>A new main form as the program shows it at start: the default instance, loaded.</summary>
     Public Function MainForm() As Form1
         WindowsApplication1.My.MyProject.Forms.Form1 = Nothing
+        ' The old form's fonts are finalized while this thread waits: libgdiplus is not safe
+        ' against a finalizer freeing a font while this thread draws text.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         Messages.Clear()
         Dim f As Form1 = WindowsApplication1.My.MyProject.Forms.Form1
         f.Show()
