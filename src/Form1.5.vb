@@ -202,6 +202,8 @@ Partial Public Class Form1
             Case "Expansion"
                 indexb = 6
         End Select
+        PostCr = If(CheckBox131.Checked, "Yes", "No")
+        PostTr = If(CheckBox132.Checked, "Yes", "No")
 
         ' Text16 holds the head bearing area for studs and bolts and the hook bearing length for
         ' J/L hooks. Post-installed types do not read it.
