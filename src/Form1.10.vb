@@ -199,7 +199,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ToolStripMenuItem2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripMenuItem2.Click
-        Process.Start("http://secure.vendor.example/product/download.php?isbn=520080616M")
+        OpenWithDesktop("http://secure.vendor.example/product/download.php?isbn=520080616M")
     End Sub
 
     Private Sub CheckForUpdateToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CheckForUpdateToolStripMenuItem.Click
@@ -212,6 +212,6 @@ Partial Public Class Form1
     Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Dim link As String
         link = "http://secure.vendor.example/product/download.php?isbn=520080616"
-        Process.Start(link)
+        OpenWithDesktop(link)
     End Sub
 End Class

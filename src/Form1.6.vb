@@ -6,12 +6,12 @@ Partial Public Class Form1
 
     Private Sub DetailedOutputToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles DetailedOutputToolStripMenuItem.Click
         If run_Done = True Then
-            System.Diagnostics.Process.Start(filename)
+            OpenWithDesktop(filename)
         End If
     End Sub
     Private Sub SimpleOutputToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SimpleOutputToolStripMenuItem.Click
         If run_Done = True Then
-            System.Diagnostics.Process.Start(simpfilename)
+            OpenWithDesktop(simpfilename)
         End If
     End Sub
 

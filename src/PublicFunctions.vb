@@ -542,4 +542,16 @@ Module PublicFunctions
 
     End Sub
 
+    ''' <summary>
+    ''' Opens a file or address with the desktop's program for it. Where shell-execute fails, as
+    ''' under Mono, the target is handed to xdg-open.
+    ''' </summary>
+    Sub OpenWithDesktop(ByVal target As String)
+        Try
+            Process.Start(target)
+        Catch ex As System.ComponentModel.Win32Exception
+            Process.Start("xdg-open", """" & target & """")
+        End Try
+    End Sub
+
 End Module

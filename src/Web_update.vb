@@ -17,7 +17,7 @@ Module Web_update
             End Using
             Net_Err = 0
             If New Version(latest) > New Version(PrVersion) Then
-                Form1.LinkLabel1.Text = "Version " & latest & " is available. Click here to download."
+                Form1.LinkLabel1.Text = "Update " & latest
                 Form1.LinkLabel1.Visible = True
                 If CheckUpdate = 1 Then MsgBox("A new version (" & latest & ") is available.", MsgBoxStyle.Information, "Check for Update")
             ElseIf CheckUpdate = 1 Then

@@ -6,8 +6,6 @@ Public Class RunAnalysisTests
         Gui.Run(Sub()
                     reports = Analyse(SingleBolt)
                     Assert.True(run_Done)
-                    ' Output > Detailed Output hands the PDF to the desktop's opener
-                    Assert.Equal(DetailedPdf, filename)
                 End Sub)
         For Each heading In {"1. STEEL STRENGTH OF ANCHOR IN TENSION", "2. CONCRETE BREAKOUT STRENGTH IN TENSION", "3. STRENGTH IN CONCRETE SIDE FACE BLOWOUT",
                              "4. PULLOUT STRENGTH OF ANCHOR IN TENSION", "5. CONCRETE BREAKOUT STRENGTH IN SHEAR", "6. STEEL STRENGTH OF ANCHOR IN SHEAR",
@@ -17,6 +15,29 @@ Public Class RunAnalysisTests
         Next
         Assert.Contains("ANCHOR FORCES", reports(0))
         Assert.DoesNotContain("CHECK TO PREVENT BRITTLE FAILURE", reports(0))   ' SDC B
+    End Sub
+
+    <Fact>
+    Public Sub DetailedOutputOpensTheReport()
+        ' a stand-in xdg-open, first on PATH, records what it is handed
+        Dim bin = IO.Path.Combine(IO.Path.GetTempPath(), "xdg-open-stand-in")
+        Dim opened = IO.Path.Combine(bin, "opened.txt")
+        IO.Directory.CreateDirectory(bin)
+        IO.File.Delete(opened)
+        IO.File.WriteAllText(IO.Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > """ & opened & """" & vbLf)
+        Process.Start("chmod", "+x " & bin & "/xdg-open").WaitForExit()
+        Dim searchPath = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", bin & ":" & searchPath)
+        Try
+            Gui.Run(Sub()
+                        Analyse(SingleBolt)
+                        WindowsApplication1.My.MyProject.Forms.Form1.DetailedOutputToolStripMenuItem.PerformClick()
+                    End Sub)
+            Assert.True(Threading.SpinWait.SpinUntil(Function() IO.File.Exists(opened), 5000))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", searchPath)
+        End Try
+        Assert.Equal(DetailedPdf, IO.File.ReadAllText(opened).Trim())
     End Sub
 
     <Fact>
