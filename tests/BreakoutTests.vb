@@ -110,12 +110,16 @@ Public Class BreakoutTests
         Assert.Equal("negative", ConcShNew.x_sh_dir)
     End Sub
 
+    ''' <summary>One expansion anchor, hef 3 in., 5 in. from the right edge, in cracked concrete under tension and shear; neither post-installed box ticked.</summary>
+    Private Shared ReadOnly Expansion As String() = {
+        "Combo92", "ACI 318-14", "Combo91", "B", "ComboBox51", "Grid", "Text1", "1", "Text8", "1", "Text9", "1",
+        "Text12", "20", "Text13", "5", "Text14", "20", "Text15", "20", "CheckBox151", "False",
+        "Combo1", "Expansion", "Combo2", "ASTM A 307 Grade C", "Text2", "0.5", "Text3", "0.142", "Text4", "3", "Text5", "8",
+        "ComboBox2", "YES", "Combo5", "Option 1", "TextBox1013", "1", "TextBox1022", "0.5"}
+
     <Fact>
     Public Sub ExpansionAnchorWithDistanceSleeveUsesTwoDiameters()
-        Run({"Combo92", "ACI 318-14", "Combo91", "B", "ComboBox51", "Grid", "Text1", "1", "Text8", "1", "Text9", "1",
-             "Text12", "20", "Text13", "5", "Text14", "20", "Text15", "20", "CheckBox151", "False",
-             "Combo1", "Expansion", "Combo2", "ASTM A 307 Grade C", "Text2", "0.5", "Text3", "0.142", "Text4", "3", "Text5", "8",
-             "ComboBox2", "NO", "Combo5", "Option 1", "CheckBox132", "True", "TextBox1013", "1", "TextBox1022", "0.5"})
+        Run(Expansion, {"ComboBox2", "NO", "CheckBox132", "True"})
         Assert.Equal(1.0F, ConcShNew.Le)
         Assert.Equal(0.7 * 1.4 * Vb(1, 5), CDbl(VcbgX), 3)
     End Sub
@@ -123,10 +127,7 @@ Public Class BreakoutTests
     <Fact>
     Public Sub ExpansionAnchorWithBothBoxesUntickedInCrackedConcrete()
         ' a fresh form whose two post-installed boxes were never touched
-        Dim report = Run({"Combo92", "ACI 318-14", "Combo91", "B", "ComboBox51", "Grid", "Text1", "1", "Text8", "1", "Text9", "1",
-             "Text12", "20", "Text13", "5", "Text14", "20", "Text15", "20", "CheckBox151", "False",
-             "Combo1", "Expansion", "Combo2", "ASTM A 307 Grade C", "Text2", "0.5", "Text3", "0.142", "Text4", "3", "Text5", "8",
-             "ComboBox2", "YES", "Combo5", "Option 1", "TextBox1013", "1", "TextBox1022", "0.5"})
+        Dim report = Run(Expansion)
         Assert.Equal(3.0F, ConcShNew.Le)   ' min(hef, 8da)
         Assert.True(VcbgX > 0)
         Assert.Contains("Anchors are NOT qualified for use in cracked concrete.", report)
