@@ -65,7 +65,8 @@ Partial Public Module ConcShNew
             Vu3 = -0.1
             precc_x2 = 0
         End If
-        If arrtype = "Grid" Then
+        ' A perimeter of one row or one column has no interior, so it counts as a grid.
+        If arrtype = "Grid" Or NROW = 1 Or NCOL = 1 Then
             index2 = nrow1 * ncol1
         ElseIf arrtype = "Perimeter" Then
             index2 = nrow1 * ncol1 - (nrow1 - 2) * (ncol1 - 2)

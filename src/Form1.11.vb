@@ -588,7 +588,11 @@ Partial Public Class Form1
                 Next NC1
             Next NR1
         End If
+        ' The finished bitmap replaces the shown one; its Graphics and the old bitmap are released.
+        g.Dispose()
+        Dim shown As Image = PictureBox1.Image
         PictureBox1.Image = pic
+        If shown IsNot Nothing Then shown.Dispose()
     End Sub
 
     ''' <summary>

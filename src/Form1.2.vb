@@ -6,8 +6,8 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Opens the file named in filepathload without a dialog when it is set, otherwise asks. With
-    ''' On Error Resume Next any failing step, including the load, is skipped and the rest still
-    ''' runs.
+    ''' On Error Resume Next any failing step is skipped and the rest still runs; a failed load is
+    ''' reported and leaves no project file named, so Save asks for one.
     ''' </summary>
     Sub OpenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
         On Error Resume Next
@@ -43,6 +43,7 @@ Partial Public Class Form1
             ' Everything below reads code, LC, welded, D623, bondcat, category and the other
             ' loaded fields after this call, so those steps must stay after it.
             openfile(3)
+            If Err.Number <> 0 Then MsgBox("The file could not be opened: " & Err.Description) : FileClose(3) : filepath = "" : Exit Sub
 
             ' When Text1 is 1, TextBox1025 and TextBox1026 are forced to 0 and locked.
             If Val(Text1.Text) = 1 Then
@@ -333,6 +334,7 @@ Partial Public Class Form1
             dirpath = IO.Path.GetDirectoryName(filepath)
             filename = IO.Path.GetFileName(filepath)
             filesave(2)
+            If Err.Number <> 0 Then MsgBox("The file could not be saved: " & Err.Description) : FileClose(2) : filepath = ""
         End If
 
     End Sub
@@ -365,6 +367,7 @@ Partial Public Class Form1
         End If
 
         filesave(1)
+        If ifsaveas = 1 And Err.Number <> 0 Then MsgBox("The file could not be saved: " & Err.Description) : FileClose(1) : filepath = ""
 
         ' The confirmation form is shown only when the path was already known, not after choosing
         ' a name in the dialog.

@@ -98,7 +98,7 @@ loop1:
 		If Combo2.Text = "ASTM A 307 Grade C" Then Text7.Text = 58000 : indexsteel = 1 : indexsteel = 1
 		If Title <> "Quick Anchor v3 Free Edition" Then
 			If Combo2.Text = "ASTM A 354 Grade BC" Then Text7.Text = 125000 : indexsteel = 1
-			If Combo2.Text = "ASTM A 354 Grade BD" Then Text7.Text = 125000 : indexsteel = 1
+			If Combo2.Text = "ASTM A 354 Grade BD" Then Text7.Text = 150000 : indexsteel = 1
 			' Strength depends on diameter: up to 1 gives 120000, above 1.5 gives 90000, and in
 			' between gives 105000.
 			If Combo2.Text = "ASTM A 449 Grade 1" Then

@@ -232,8 +232,8 @@ Partial Public Class Form1
         End If
 
         ' Perimeter count is the full grid less the interior grid. For example, 3 rows x 4 columns
-        ' give 12 - 1 x 2 = 10 anchors.
-        If arrtype = "Perimeter" And (NROW * NCOL - (NROW - 2) * (NCOL - 2)) <> N Then
+        ' give 12 - 1 x 2 = 10 anchors; one row or column has no interior.
+        If arrtype = "Perimeter" And (NROW * NCOL - Math.Max(0, NROW - 2) * Math.Max(0, NCOL - 2)) <> N Then
             MsgBox("Wrong number of row/column specified!")
             Exit Sub
         End If
@@ -830,7 +830,7 @@ Partial Public Class Form1
             Call Output.reg(myDocument, page, gfx, "= " & 1.9 * Fy & " psi")
         End If
 
-        If ((1.9 * Fy) > 125000) Then
+        If ((futaInput > 125000) And ((Fy <= 0) Or (1.9 * Fy > 125000))) Then
             Call Output.regsubreg(myDocument, page, gfx, "> 125000......f", "uta")
             Call Output.reg(myDocument, page, gfx, "= 125000 psi")
         End If

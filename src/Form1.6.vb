@@ -264,6 +264,7 @@ NEW1:
         g.DrawString("B", D31font, Brushes.Black, 452 * dpiRATIO, 404 * dpiRATIO)
 
 
+        Titlefont.Dispose() : D31font.Dispose()
     End Sub
 
 End Class

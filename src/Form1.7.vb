@@ -24,6 +24,7 @@ Partial Public Class Form1
         g.DrawString("e", f, Brushes.Black, 188 * dpiRATIO, 67 * dpiRATIO)
         g.DrawString("y", f2, Brushes.Black, 198 * dpiRATIO, 72 * dpiRATIO)
        
+        f.Dispose() : f2.Dispose()
     End Sub
 
  
@@ -58,6 +59,7 @@ Partial Public Class Form1
         g.DrawString("c", f, Brushes.Black, 370 * dpiRATIO, 42 * dpiRATIO)
         g.DrawString("p  B", f2, Brushes.Black, 378 * dpiRATIO, 47 * dpiRATIO)
         g.DrawString(",", f4, Brushes.Black, 385 * dpiRATIO, 44 * dpiRATIO)
+        f.Dispose() : f2.Dispose() : f4.Dispose()
     End Sub
 
  

@@ -23,6 +23,7 @@ Partial Public Class Form1
 
 
 
+        dbFont.Dispose() : dbFont9.Dispose() : syFont.Dispose()
     End Sub
     Private Sub Panel1_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles Panel1.Paint
         Dim dbFont As New System.Drawing.Font("Microsoft Sans Sarif", 10, FontStyle.Bold)
@@ -33,6 +34,7 @@ Partial Public Class Form1
         g.DrawString("uta", dbFont9, Brushes.Black, 330 * dpiRATIO, 40 * dpiRATIO)
         g.DrawString("f", dbFont, Brushes.Black, 505 * dpiRATIO, 33 * dpiRATIO)
         g.DrawString("ya", dbFont9, Brushes.Black, 510 * dpiRATIO, 40 * dpiRATIO)
+        dbFont.Dispose() : dbFont9.Dispose()
     End Sub
 
     Private Sub Panel10_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles Panel10.Paint
@@ -55,6 +57,7 @@ Partial Public Class Form1
         g.DrawString("uz", dbFont9, Brushes.Black, 397 * dpiRATIO, 491 * dpiRATIO)
 
 
+        dbFont.Dispose() : dbFont9.Dispose()
     End Sub
 
 End Class

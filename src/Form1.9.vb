@@ -33,6 +33,7 @@ Partial Public Class Form1
         g.DrawString(",", fntHt_Large, Brushes.Black, 659 * dpiRATIO, 30 * dpiRATIO)
 
 
+        fntAth_Large.Dispose() : fntAth_Med.Dispose() : fntHt_Large.Dispose()
     End Sub
 
     Private Sub Panel13_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel13.Paint
@@ -60,6 +61,7 @@ Partial Public Class Form1
         g.DrawString("a", fntAth_SMALL, Brushes.Black, 525 * dpiRATIO, 108 * dpiRATIO)
         
         
+        fntAth.Dispose() : fntAth_SMALL.Dispose() : fntHt.Dispose() : fntSym.Dispose()
     End Sub
 
     Private Sub Panel14_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel14.Paint
@@ -74,6 +76,7 @@ Partial Public Class Form1
         g.DrawString("cr", fntAth_SMALL, Brushes.Black, 575 * dpiRATIO, 158 * dpiRATIO)
        
 
+        fntSym.Dispose() : fntAth_SMALL.Dispose()
     End Sub
 
 

@@ -856,8 +856,8 @@ Public Module Pry
 
                     Output.shift_x(115)
                     Output.reg(doc, page, gfx, "= (" + Format(Avcbx, "############0.00") + "/" + Format(ANCVCOT, "############0.00") + ")x")
-                    If N > 1 Then Output.reg(doc, page, gfx, Format(PSI6VTX, "0.00") + "x")
-                    Output.reg(doc, page, gfx, Format(ANXVCTX, "0.00") + "x" + Format(PSI9VTX, "0.00") + "x" + Format(VBX, "############0.00"))
+                    If N > 1 Then Output.reg(doc, page, gfx, Format(ANXVCTX, "0.00") + "x")
+                    Output.reg(doc, page, gfx, Format(PSI6VTX, "0.00") + "x" + Format(PSI9VTX, "0.00") + "x" + Format(VBX, "############0.00"))
                     Output.NewLine(doc, page, gfx, 1)
                     Output.shift_x(115)
                     Output.reg(doc, page, gfx, "= " + Format(VBTX, "############0.00") + " kips")
@@ -1071,8 +1071,8 @@ Public Module Pry
 
                     Output.shift_x(115)
                     Output.reg(doc, page, gfx, "= (" + Format(Avcby, "############0.00") + "/" + Format(ANCVCOT, "############0.00") + ")x")
-                    If N > 1 Then Output.reg(doc, page, gfx, Format(PSI6VTY, "0.00") + "x")
-                    Output.reg(doc, page, gfx, Format(ANXVCTY, "0.00") + "x" + Format(PSI9VTY, "0.00") + "x" + Format(VBX, "############0.00"))
+                    If N > 1 Then Output.reg(doc, page, gfx, Format(ANXVCTY, "0.00") + "x")
+                    Output.reg(doc, page, gfx, Format(PSI6VTY, "0.00") + "x" + Format(PSI9VTY, "0.00") + "x" + Format(VBX, "############0.00"))
                     Output.NewLine(doc, page, gfx, 1)
                     Output.shift_x(115)
                     Output.reg(doc, page, gfx, "= " + Format(VBTY, "############0.00") + " kips")

@@ -553,7 +553,7 @@ Public Module SideFaceNew
 
                     End If
 
-                    If H < 2.5 * CrCa1 Then
+                    If H <= 2.5 * CrCa1 Then
                         Output.regsubreg(doc, page, gfx, "≥ h", "ef")
                         Output.reg(doc, page, gfx, "/2.5. Therefore, sideface blowout does not apply.")
                         Output.NewLine(doc, page, gfx, 2)
@@ -762,7 +762,8 @@ Public Module SideFaceNew
 
                         ElseIf ROW = NROW Then
                             BOLTcnt = 2 * (line + NROW - 2) + (NCOL - line)
-
+                        Else
+                            Continue For
                         End If
                     ElseIf line = NCOL Then
                         If ROW < NROW Then
@@ -828,7 +829,7 @@ Public Module SideFaceNew
         Else
 
             If arrtype = "Perimeter" And line > 1 And line < NCOL Then
-                lowers1 = (NCOL - 1) * SY
+                lowers1 = (NROW - 1) * SY
             Else
                 ' In every other case, adjacent counted anchors are taken as one pitch SY apart.
                 lowers1 = SY
@@ -902,7 +903,8 @@ Public Module SideFaceNew
 
                         ElseIf ROW = NROW Then
                             BOLTcnt = 2 * (line + NROW - 2) + (NCOL - line)
-
+                        Else
+                            Continue For
                         End If
                     ElseIf line = NCOL Then
                         If ROW < NROW Then
@@ -958,7 +960,7 @@ Public Module SideFaceNew
         Else
 
             If arrtype = "Perimeter" And line > 1 And line < NCOL Then
-                lowers2 = (NCOL - 1) * SY
+                lowers2 = (NROW - 1) * SY
             Else
                 lowers2 = SY
             End If
@@ -1021,10 +1023,11 @@ Public Module SideFaceNew
                         BOLTcnt = line
                     ElseIf ROW > 1 And ROW < NROW Then
                         If line = 1 Then
-                            BOLTcnt = NCOL + 2 * (ROW - 1) + 1
+                            BOLTcnt = NCOL + 2 * (ROW - 2) + 1
                         ElseIf line = NCOL Then
-                            BOLTcnt = NCOL + 2 * (ROW - 1) + 2
-
+                            BOLTcnt = NCOL + 2 * (ROW - 2) + 2
+                        Else
+                            Continue For
                         End If
                     ElseIf ROW = NROW Then
                         BOLTcnt = NCOL + 2 * (NROW - 2) + line
@@ -1070,7 +1073,7 @@ Public Module SideFaceNew
             TsfbB = edgeF_1 * Tsfb0_1
         Else
             If arrtype = "Perimeter" And ROW > 1 And ROW < NROW Then
-                lowers1 = (NROW - 1) * SX
+                lowers1 = (NCOL - 1) * SX
             Else
                 lowers1 = SX
             End If
@@ -1131,10 +1134,11 @@ Public Module SideFaceNew
                         BOLTcnt = line
                     ElseIf ROW > 1 And ROW < NROW Then
                         If line = 1 Then
-                            BOLTcnt = NCOL + 2 * (ROW - 1) + 1
+                            BOLTcnt = NCOL + 2 * (ROW - 2) + 1
                         ElseIf line = NCOL Then
-                            BOLTcnt = NCOL + 2 * (ROW - 1) + 2
-
+                            BOLTcnt = NCOL + 2 * (ROW - 2) + 2
+                        Else
+                            Continue For
                         End If
                     ElseIf ROW = NROW Then
                         BOLTcnt = NCOL + 2 * (NROW - 2) + line
@@ -1181,7 +1185,7 @@ Public Module SideFaceNew
             TsfbT = edgeF_2 * Tsfb0_2
         Else
             If arrtype = "Perimeter" And ROW > 1 And ROW < NROW Then
-                lowers2 = (NROW - 1) * SX
+                lowers2 = (NCOL - 1) * SX
             Else
                 lowers2 = SX
             End If

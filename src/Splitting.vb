@@ -314,9 +314,10 @@ Public Class Splitting
 
         End If
         ' For torqued anchors, spacing and all edges use a fixed 6D limit with no reduced
-        ' diameter. Dr, Text1 and Command2 are not touched here, so they keep whatever an earlier
-        ' not-torqued run left.
+        ' diameter, so an offer left by an earlier not-torqued run is withdrawn.
         If Option2.Checked = True Then
+            Text1.Visible = False
+            Command2.Visible = False
             ' Example: D = 0.75 gives a 4.5 minimum for both spacing and edge distance.
             spmin = 6 * D
             If (SX <> 0) And (SX < spmin) Then

@@ -1,4 +1,4 @@
-''' <summary>Concrete breakout in tension and shear and adhesive bond, through Run Analysis (f'c 4000, d 0.5 in.).</summary>
+''' <summary>Concrete breakout in tension and shear, side-face blowout and adhesive bond, through Run Analysis (f'c 4000, d 0.5 in.).</summary>
 <Collection("GUI")>
 Public Class BreakoutTests
     Private Shared ReadOnly RootFc As Double = Math.Sqrt(4000)
@@ -100,6 +100,30 @@ Public Class BreakoutTests
         Assert.Contains("ca1 = 5.33 in. is used", report)
         Dim ca1 = 8 / 1.5
         Assert.Equal(0.7 * (14 * 8 / (4.5 * ca1 ^ 2)) * (0.7 + 0.3 * 4 / (1.5 * ca1)) * Vb(4, ca1), CDbl(VcbgX), 2)
+    End Sub
+
+    ''' <summary>Three headed bolts in one row at 6 in., 5 in. from the right edge, under shear.</summary>
+    Private Shared ReadOnly Row As String() = {
+        "Combo92", "ACI 318-14", "Combo91", "B", "ComboBox51", "Grid", "Text1", "3", "Text8", "1", "Text9", "3",
+        "Text10", "6", "Text12", "20", "Text13", "5", "Text14", "20", "Text15", "20", "CheckBox151", "False",
+        "Combo1", "Headed Bolt", "Combo2", "ASTM A 307 Grade C", "Text2", "0.5", "Text3", "0.142", "Text16", "0.291", "Text4", "6", "Text5", "18",
+        "ComboBox2", "YES", "Combo5", "Option 1", "TextBox1022", "2"}
+
+    <Fact>
+    Public Sub PerimeterOfOneRowIsAnalysedAsThatRow()
+        Run(Row)
+        Dim grid = VcbgX
+        Run(Row, {"ComboBox51", "Perimeter"})
+        Assert.Equal(grid, VcbgX)
+    End Sub
+
+    <Fact>
+    Public Sub SideFaceBlowoutDoesNotApplyWhereHefIs2_5Ca1()
+        ' two bolts in tension, 1.5 in. from the left edge; the bottom edge is exactly hef/2.5 = 2 in. away
+        Dim report = Run(Row, {"Text1", "2", "Text8", "1", "Text9", "2", "Text12", "1.5", "Text13", "20", "Text15", "2", "Text4", "5",
+                               "TextBox1013", "4", "TextBox1022", "0"})
+        Assert.Contains("Critical anchor row is row 1 from the bottom edge", report)
+        Assert.DoesNotContain("99999", report)
     End Sub
 
     <Fact>

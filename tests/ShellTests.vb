@@ -34,6 +34,27 @@ Public Class ShellTests
         Assert.Equal(IO.File.ReadAllText(files(1)), IO.File.ReadAllText(files(2)))
     End Sub
 
+    <Fact>
+    Public Sub OpenOrSaveThatFailsSaysSoAndForgetsThePath()
+        Gui.Run(Sub()
+                    Dim f = Gui.MainForm()
+                    filepathload = "/nonexistent/project.txt"
+                    f.OpenToolStripMenuItem.PerformClick()
+                    Assert.Contains("could not be opened", String.Join(" ", Gui.Messages))
+                    Assert.Equal("", filepath)
+                    ' sysfs takes no new file, even from root
+                    dirpath = "/sys"
+                    filename = "project.txt"
+                    Gui.Messages.Clear()
+                    Gui.Answering({"Save"}, Sub() f.SaveAsToolStripMenuItem.PerformClick())
+                    Assert.Contains("could not be saved", String.Join(" ", Gui.Messages))
+                    Assert.Equal("", filepath)
+                    Gui.Messages.Clear()
+                    Gui.Answering({"Save"}, Sub() f.SaveToolStripMenuItem.PerformClick())
+                    Assert.Contains("could not be saved", String.Join(" ", Gui.Messages))
+                End Sub)
+    End Sub
+
     ''' <summary>Edits the project, closes the window and answers the save prompt with the given button.</summary>
     Private Shared Function CloseEdited(ByVal answer As String, ByVal saveTo As String) As Boolean
         Dim closed As Boolean
@@ -79,6 +100,20 @@ Public Class ShellTests
         Gui.Run(Sub()
                     Dim f = Gui.MainForm()
                     SetInputs(f, "Combo1", "Headed Bolt", "Text1", "2", "Text8", "1", "Text9", "2", "Text10", "1.5", "Text12", "10", "Text13", "10", "Text14", "10", "Text15", "10", "Text2", "0.5", "Text3", "0.142", "Text4", "6", "Text5", "12")
+                    ' switching to torqued anchors withdraws the reduced diameter offered for untorqued ones
+                    Dim splitting = WindowsApplication1.My.MyProject.Forms.Splitting, offered = True
+                    Dim torqued As New Timer With {.Interval = 100}
+                    AddHandler torqued.Tick, Sub()
+                                                 If Not splitting.Visible Then Exit Sub
+                                                 torqued.Stop()
+                                                 splitting.Option2.Checked = True
+                                                 offered = splitting.Command2.Visible
+                                                 splitting.Command1.PerformClick()
+                                             End Sub
+                    torqued.Start()
+                    Gui.Answering({"(none)"}, Sub() f.CheckForSplittingFailureToolStripMenuItem.PerformClick())
+                    Assert.False(offered)
+                    splitting.Option1.Checked = True
                     Gui.Answering({"Revise Diameter", "OK"}, Sub() f.CheckForSplittingFailureToolStripMenuItem.PerformClick())
                     Assert.True(f.Text2.Text = "0.375", f.Text2.Text & " rev=" & IndexRevision & " Dr=" & Dr & " n=" & Gui.Messages.Count & " same=" & (f Is WindowsApplication1.My.MyProject.Forms.Form1))
                     Assert.Equal(1, IndexRevision)

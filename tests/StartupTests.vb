@@ -24,6 +24,15 @@ Public Class StartupTests
                         Next
                     Next
                     Assert.True(black > 20)
+                    ' a perimeter of one row holds its count, which may be typed again
+                    f.ComboBox51.Text = "Perimeter"
+                    f.ActiveControl = f.Text1
+                    f.Text1.Text = "3"
+                    f.ActiveControl = f.Text8
+                    f.Text8.Text = "1"
+                    f.ActiveControl = f.Text1
+                    f.ActiveControl = f.Text10
+                    Assert.Equal({"1", "3"}, {f.Text8.Text, f.Text9.Text})
                 End Sub)
     End Sub
 
