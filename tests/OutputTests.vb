@@ -7,7 +7,7 @@ Public Class OutputTests
         Dim detailedFile = System.IO.Path.GetTempFileName(), simpleFile = System.IO.Path.GetTempFileName()
         Dim moduleDoc As New PdfDocument()   ' as each report module passes its own, never saved
         Gui.Run(Sub()
-                    ' A refused run lays out the pages as Form1.5.vb does
+                    ' A refused run lays out the pages as Form1.RunAnalysis.vb does
                     Analyse({"Text1", ""})
                     pro9 = "Test project"
                     Dim detailed As New PdfDocument(), simple As New PdfDocument()
