@@ -1,15 +1,6 @@
 Partial Public Module ConcShNew
-    ''' <summary>
-    ''' Module-level Dim is private to this module. Both documents are created once and shared by
-    ''' every calculation, so pages added by one run stay until a new document is assigned.
-    ''' </summary>
     Dim doc As New PdfSharp.Pdf.PdfDocument
     Dim simpdoc As New PdfSharp.Pdf.PdfDocument
-    ''' <summary>
-    ''' Module fields live for the whole program run and are never reset between calculations. Any
-    ''' field a calculation does not assign keeps the previous run's value, and Boolean flags start
-    ''' False.
-    ''' </summary>
     Public CHARVcb As String
     Public Vx_max_anch As Single, Vx_max_ratio As Single
     Public Vy_max_anch As Single, Vy_max_ratio As Single

@@ -15,12 +15,6 @@ Partial Public Class Form1
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    ''' <summary>
-    ''' A WithEvents field rewires its Handles-clause handlers on assignment. Assigning a new
-    ''' control to one of these fields detaches those handlers from the old control and attaches
-    ''' them to the new one. Setting a field to Nothing silently stops its handlers from firing.
-    ''' Friend makes each control reachable from anywhere in the assembly, not only from this form.
-    ''' </summary>
     Friend WithEvents OpenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SaveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SaveAsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -77,11 +71,6 @@ Partial Public Class Form1
     Friend WithEvents Label93 As System.Windows.Forms.Label
     Friend WithEvents CheckBox151 As System.Windows.Forms.CheckBox
     Friend WithEvents GroupBox151 As System.Windows.Forms.GroupBox
-    ''' <summary>
-    ''' TabControl is written without a namespace here, unlike the declarations around it. This file
-    ''' imports no System.Windows.Forms, so the name has to resolve through an import declared
-    ''' outside this file.
-    ''' </summary>
     Friend WithEvents TabControl1 As TabControl
     Friend WithEvents Label13 As Windows.Forms.Label
     Friend WithEvents Label14 As Windows.Forms.Label
@@ -107,41 +96,18 @@ Partial Public Class Form1
     Friend WithEvents ShearSupp As Windows.Forms.ComboBox
     Friend WithEvents Label44 As Windows.Forms.Label
 
-    ''' <summary>
-    ''' Like the other Integer fields, this starts at 0 until it is assigned.
-    ''' </summary>
     Dim checkPrint As Integer
     Dim bmp As Bitmap
 
     Dim sendervar As Object
-    ''' <summary>
-    ''' The Graphics inside a PaintEventArgs is valid only while the Paint handler that received it
-    ''' is running. The framework disposes it when the event returns, so drawing through
-    ''' graphvar.Graphics at any later point throws. Code outside that handler has to get its own
-    ''' Graphics, for example from a Bitmap.
-    ''' </summary>
     Dim graphvar As System.Windows.Forms.PaintEventArgs
-    ''' <summary>
-    ''' A String field is Nothing, not an empty string, until it is assigned.
-    ''' </summary>
     Dim appPath As String
 
 
 
-    ''' <summary>
-    ''' These are Integer fields. In VB, / on two Integers returns a Double, while \ truncates
-    ''' toward zero, so 7 / 2 = 3.5 but 7 \ 2 = 3. A count mixed with a Single spacing is widened to
-    ''' Single, for example 3 * 1.5F = 4.5.
-    ''' </summary>
     Private NACH1 As Integer
     Private NROW1 As Integer
     Private NCOL1 As Integer
-    ''' <summary>
-    ''' Until assigned, every Single field in this block is 0. Dividing a Single by 0 does not
-    ''' throw: it gives Infinity, or NaN for 0 / 0. So a spacing, distance or size that has not yet
-    ''' been read from the form feeds through the layout arithmetic without any error and shows up
-    ''' only as a missing or misplaced shape.
-    ''' </summary>
     Private SCOL1 As Single
     Private SROW1 As Single
     Private TPCA1 As Single
@@ -149,19 +115,9 @@ Partial Public Class Form1
     Private LTCA1 As Single
     Private RTCA1 As Single
 
-    ''' <summary>
-    ''' VB resolves names without regard to case, so inside this class the bare name Label binds to
-    ''' this Integer field, not to the control type. Every Label declaration above is fully
-    ''' qualified for that reason. An unqualified "As Label" or "New Label" added to this class
-    ''' would refer to this field and fail to compile.
-    ''' </summary>
     Private LABEL As Integer
 
 
-    ''' <summary>
-    ''' XL0 and YL0 are read as one offset pair, and the pairs below follow the same pattern. Change
-    ''' both members of a pair together, or the label will move along only one axis.
-    ''' </summary>
     Private XL0 As Single      ' Label displacement (inch)
     Private YL0 As Single
     Private XLOC0 As Single    ' Anchor cods.
@@ -198,10 +154,6 @@ Partial Public Class Form1
     Private PR_YC As Single
     Private ANC_XC As Single     '  Anchor geometric centroid
     Private ANC_YC As Single
-    ''' <summary>
-    ''' This count is an Integer and starts at 0. Any loop that runs from 1 to it executes no passes
-    ''' until it is set.
-    ''' </summary>
     Private ANC_LABLE As Integer     ' # of anchors
     Private PCLT As Single      ' Leftmost point on proj. anchors
     Private PCRT As Single      ' Rightmost point on proj. anchors
@@ -216,31 +168,15 @@ Partial Public Class Form1
     Private LXR As Single       ' reduced label size 
     Private LYR As Single
     Private SCALER As Single    ' rduced label size
-    ''' <summary>
-    ''' According to the existing comments, NLX and NLY are millimetres while LX and LY are inches,
-    ''' so matching values differ by a factor of 25.4. A 4 in size is 101.6 mm. Single keeps only
-    ''' about 7 significant digits, so a value converted to millimetres and back may not compare
-    ''' equal to the original with =.
-    ''' </summary>
     Private NLX As Single       ' label size (mm)
     Private NLY As Single
     Private NSCOL As Single     ' label size (mm)
     Private NSROW As Single
-    ''' <summary>
-    ''' The existing comment says inches here, while the N-prefixed sizes above are in millimetres.
-    ''' Check which unit a value is in before mixing the two groups in one expression.
-    ''' </summary>
     Private NTPCA As Single     ' top, lt.and rt.distances (inch)
     Private NBMCA As Single
     Private NLTCA As Single
     Private NRTCA As Single
 
-    ''' <summary>
-    ''' Graphics, Bitmap, Font, Pen and CustomLineCap all wrap GDI+ handles and implement
-    ''' IDisposable. If one of these fields is given a new instance without disposing the old one,
-    ''' the old handle stays alive until the finalizer runs. Dispose a Graphics created from pic
-    ''' before pic itself, because it draws into that bitmap.
-    ''' </summary>
     Dim g As Graphics
     Dim pic As Bitmap
     Dim textfont As Font
@@ -248,11 +184,6 @@ Partial Public Class Form1
     Dim textfont3 As System.Drawing.Font
 
 
-    ''' <summary>
-    ''' Both arrays are Nothing until assigned. A Pen's DashPattern rejects an empty array and any
-    ''' zero or negative entry. Each entry is a length measured in pen widths, so the pattern {4, 2}
-    ''' on a 2-pixel pen draws 8 pixels on and 4 pixels off.
-    ''' </summary>
     Dim dashs1() As Single
     Dim dashs2() As Single
 
@@ -264,10 +195,6 @@ Partial Public Class Form1
     Dim arrowPenV As Pen
     Dim blackPen As Pen
     Dim grayPen As Pen
-    ''' <summary>
-    ''' Like the pens, this starts as Nothing. It has to be created before a pen that uses it as a
-    ''' start or end cap is drawn with.
-    ''' </summary>
     Dim arrowcap As CustomLineCap
 
 End Class

@@ -1,14 +1,7 @@
 Module Module1
     Public Path1, Pth
-    ''' <summary>
-    ''' One As clause types every name back to the previous clause, so indexd, fileVerf and
-    ''' indexchange are Object and dirpath through Yvalue are String.
-    ''' </summary>
     Public indexd, fileVerf, indexchange As Object, dirpath, filename, simpfilename, filepath, filepathload, AltText, Yvalue As String
     Public indexsteel, PHIseis, DrvIni
-    ''' <summary>
-    ''' Names with no As clause are Object, so type errors here surface only at run time.
-    ''' </summary>
     Public CXLEFT, CXRIGHT, CYTOP, CYBOTTOM, N, NCOL, NROW, SX, SY, txtD, CB, indexb, Hc, Fc, D, H, PHIcv, eccVX, nt, F, indexthread, indexF, Dr, Area, IndexRevision, IChange, indexgr, outheader
     Public VcbgX, VcbgY, eccVY, CHARNcb, PHIcvp, PHIctp, PHIct, PHIst, PHIsv, lamb, lamba, lambabond, lambda, Abrg, Eh, Futa, Ase, Fy, Fboltmax, Fboltmin, Ta, Tcb, Tsa, Tsb, Tpn, Tbasus
     Public Vsax, Vsay, Vcpx, Vcpy, tuncr, tcr, tuncrp, tcrp, tao, tcrCode, tuncrCode, category, locationn, bondcat, Nuatt, Vuxatt, Vuyatt, omega
@@ -16,15 +9,9 @@ Module Module1
     Public kcp, cacp, CHIcnp, Tpp, Vsap
     Public lambap
     Public PostCr, PostTr As Object, CaseX, CaseY As Integer
-    ''' <summary>
-    ''' The bound is the upper index, so each dimension holds indices 0 to 30, 31 slots.
-    ''' </summary>
     Public FCol(30), FRow(30), Fbolt(30, 30), SboltX(30, 30), SboltY(30, 30), SRow(30), SCol(30)
     Public SDCat, code, LC, welded
     Public D623
-    ''' <summary>
-    ''' The As Double covers all four eccentricities, not only ecvy.
-    ''' </summary>
     Public ectx, ecty, ecvx, ecvy As Double
     Public tension, shearx, sheary
     Public prep9, phn9, email9, pro9, comp9, date9
@@ -52,22 +39,10 @@ Module Module1
     Public disppagenumber As Integer, simp_disppagenumber As Integer, dispLeftMarg As Integer, dispRightMarg As Integer, dispTopMarg As Integer, dispBotMarg As Integer, dispallowedL As Integer, dispallowedH As Integer
     Public dispXLOC As Integer, dispYLOC As Integer, simp_dispXLOC As Integer, simp_dispYLOC As Integer, prnttext As String
     Public forprintcounter As Integer, prntpagenumber As Integer, simp_forprintcounter As Integer, simp_prntpagenumber As Integer
-    ''' <summary>
-    ''' Report buffers hold rows 0 to 10000 and columns 0 to 3; a row index past 10000 throws
-    ''' IndexOutOfRangeException.
-    ''' </summary>
     Public forprint(10000, 3) As String, simp_forprint(10000, 3) As String, direc As String
-    ''' <summary>
-    ''' inch is Integer, but bodyleft through headergap share As Object, so arithmetic on them is
-    ''' late-bound.
-    ''' </summary>
     Public inch As Integer, bodyleft, bodyright, bodytop, bodybot, headerleft, headerright, headertop, headerbot, headergap As Object
     Public sq_offset As Single
     Public gfx As PdfSharp.Drawing.XGraphics, page As PdfSharp.Pdf.PdfPage, doc As PdfSharp.Pdf.PdfDocument
-    ''' <summary>
-    ''' The simp_ drawing state mirrors gfx, page and doc, so the two PDF reports keep separate
-    ''' pages.
-    ''' </summary>
     Public simp_gfx As PdfSharp.Drawing.XGraphics, simppage As PdfSharp.Pdf.PdfPage, simpdoc As PdfSharp.Pdf.PdfDocument
 
     Public run_Done As Boolean
