@@ -39,13 +39,13 @@ Partial Public Module ConcShNew
     ''' </summary>
     Private Sub shear_torsion(ByVal nrow1 As Integer, ByVal ncol1 As Integer, ByVal X0 As Single, ByVal Y0 As Single, ByVal start_ind As Integer, ByVal direction As String)
         Dim index2 As Integer
-        Dim PLX As Single = CType(Module1.PLX, Single)
-        Dim PLY As Single = CType(Module1.PLY, Single)
-        Dim Vu2 As Single = CType(Module1.Vuxtot, Single)
-        Dim Vu3 As Single = CType(Module1.Vuytot, Single)
+        Dim PLX As Single = Module1.PLX
+        Dim PLY As Single = Module1.PLY
+        Dim Vu2 As Single = Module1.Vuxtot
+        Dim Vu3 As Single = Module1.Vuytot
         Dim T_avg As Single
-        Dim precc_x2 As Single = CType(Module1.PRECCX, Single)
-        Dim precc_y2 As Single = CType(Module1.PRECCY, Single)
+        Dim precc_x2 As Single = Module1.PRECCX
+        Dim precc_y2 As Single = Module1.PRECCY
         ' A direction whose shear is zero or opposite gets a nominal 0.1 so the case can still be
         ' checked. The perpendicular eccentricity is zeroed, so torsion then comes only from
         ' Tutot.
