@@ -101,16 +101,16 @@ Partial Public Module ConcShNew
         Dim sumVy As Single
         Dim k As Integer = 1
         If arrtype = "Perimeter" Then
-            For iaaj As Integer = 1 To nrow1
-                For jaaj As Integer = 1 To ncol1
+            For row As Integer = 1 To nrow1
+                For column As Integer = 1 To ncol1
                     ' In a perimeter array only anchors on the outer rows or columns of the full
                     ' array are kept. Interior ones are skipped without advancing k.
-                    If (iaaj = 1) Or (iaaj = NROW) Then
-                        anchshearBO(k).x = X0 + start_ind * (jaaj - 1) * SX
-                        anchshearBO(k).y = Y0 + start_ind * (iaaj - 1) * SY
-                    ElseIf (jaaj = 1) Or (jaaj = NCOL) Then
-                        anchshearBO(k).x = X0 + start_ind * (jaaj - 1) * SX
-                        anchshearBO(k).y = Y0 + start_ind * (iaaj - 1) * SY
+                    If (row = 1) Or (row = NROW) Then
+                        anchshearBO(k).x = X0 + start_ind * (column - 1) * SX
+                        anchshearBO(k).y = Y0 + start_ind * (row - 1) * SY
+                    ElseIf (column = 1) Or (column = NCOL) Then
+                        anchshearBO(k).x = X0 + start_ind * (column - 1) * SX
+                        anchshearBO(k).y = Y0 + start_ind * (row - 1) * SY
                     Else
                         Continue For
                     End If
@@ -118,10 +118,10 @@ Partial Public Module ConcShNew
                 Next
             Next
         Else
-            For iaaj As Integer = 1 To nrow1
-                For jaaj As Integer = 1 To ncol1
-                    anchshearBO(k).x = X0 + start_ind * (jaaj - 1) * SX
-                    anchshearBO(k).y = Y0 + start_ind * (iaaj - 1) * SY
+            For row As Integer = 1 To nrow1
+                For column As Integer = 1 To ncol1
+                    anchshearBO(k).x = X0 + start_ind * (column - 1) * SX
+                    anchshearBO(k).y = Y0 + start_ind * (row - 1) * SY
                     k = k + 1
                 Next
             Next
@@ -306,15 +306,15 @@ Partial Public Module ConcShNew
         Next
         ' The most loaded anchors are found in anchAllAnchors by exact coordinate match. When none
         ' matches, the id keeps its earlier value.
-        For iaaj As Integer = 1 To anchAllAnchors.Count - 1
-            If anchAllAnchors(iaaj).x = Vx_max_tempx Then
-                If anchAllAnchors(iaaj).y = Vx_max_tempy Then
-                    Vx_max_temp_id = iaaj
+        For i As Integer = 1 To anchAllAnchors.Count - 1
+            If anchAllAnchors(i).x = Vx_max_tempx Then
+                If anchAllAnchors(i).y = Vx_max_tempy Then
+                    Vx_max_temp_id = i
                 End If
             End If
-            If anchAllAnchors(iaaj).x = Vy_max_tempx Then
-                If anchAllAnchors(iaaj).y = Vy_max_tempy Then
-                    Vy_max_temp_id = iaaj
+            If anchAllAnchors(i).x = Vy_max_tempx Then
+                If anchAllAnchors(i).y = Vy_max_tempy Then
+                    Vy_max_temp_id = i
                 End If
             End If
         Next

@@ -24,7 +24,7 @@ Public Module Pry
         Dim Vuy As Single
         Dim EY As Single
         Dim MINED As Single
-        Dim temp1 As Single
+        Dim hef As Single
         Dim Avcpx As Single
         Dim Avcpy As Single
         Dim Avcbx As Single
@@ -67,13 +67,13 @@ Public Module Pry
         Dim Y As Single
         Dim diams(0 To 4) As Single
         ' SX and SY are the anchor spacings. The larger one, divided by 3, is the lower bound on
-        ' the reduced depth temp1.
+        ' the reduced depth hef.
         Dim SMAX As Single = Max(SX, SY)
-        ' This is the cell size of the area search grid in inches. myeag equals it, so cells are
+        ' This is the cell size of the area search grid in inches. gridStepY equals it, so cells are
         ' square, 0.04 sq in each. A smaller value is more accurate, but the work grows with the
         ' square of (extent / spacing).
-        Dim myeab As Single = 0.2 ' In. Spacing of search grid
-        Dim myeag As Single = myeab
+        Dim gridStepX As Single = 0.2 ' In. Spacing of search grid
+        Dim gridStepY As Single = gridStepX
         Dim PSI8V As Single = 1
         Dim CTRX As Single
         Dim CTRY As Single
@@ -373,14 +373,14 @@ Public Module Pry
                 ' distance /1.5 is below H, that value is used, but not less than SMAX/3. If not,
                 ' the second largest distance /1.5 is tried the same way. Otherwise H is used.
                 ' Example: H = 8, distances 6, 9, 10, 20 and SMAX = 6: 20/1.5 = 13.3 is not below
-                ' 8, but 10/1.5 = 6.67 is, so temp1 = Max(6.67, 2) = 6.67.
+                ' 8, but 10/1.5 = 6.67 is, so hef = Max(6.67, 2) = 6.67.
                 If diams(4) / 1.5 < H Then
-                    temp1 = Max(diams(4) / 1.5, SMAX / 3)
+                    hef = Max(diams(4) / 1.5, SMAX / 3)
                 Else
                     If diams(3) / 1.5 < H Then
-                        temp1 = Max(diams(3) / 1.5, SMAX / 3)
+                        hef = Max(diams(3) / 1.5, SMAX / 3)
                     Else
-                        temp1 = H
+                        hef = H
                     End If
                 End If
                 ' The window is measured from element 1 and from the last element. This needs
@@ -388,34 +388,34 @@ Public Module Pry
                 ' window covers every anchor, loaded or not. Each side is clipped by CXLEFT,
                 ' CXRIGHT, CYBOTTOM or CYTOP, so cells beyond a concrete edge are never counted.
                 ' That clipping is what cuts the projected area at edges.
-                LEFTED = anchAllAnchors(1).x - Min(1.5 * temp1, CXLEFT) ' Extent of anchor-bank to the left of extreme left anchor
-                RIGHTED = anchAllAnchors(anchAllAnchors.Count - 1).x + Min(1.5 * temp1, CXRIGHT)
-                BOTEDGE = anchAllAnchors(1).y - Min(1.5 * temp1, CYBOTTOM)
-                TOPEDGE = anchAllAnchors(anchAllAnchors.Count - 1).y + Min(1.5 * temp1, CYTOP)
+                LEFTED = anchAllAnchors(1).x - Min(1.5 * hef, CXLEFT) ' Extent of anchor-bank to the left of extreme left anchor
+                RIGHTED = anchAllAnchors(anchAllAnchors.Count - 1).x + Min(1.5 * hef, CXRIGHT)
+                BOTEDGE = anchAllAnchors(1).y - Min(1.5 * hef, CYBOTTOM)
+                TOPEDGE = anchAllAnchors(anchAllAnchors.Count - 1).y + Min(1.5 * hef, CYTOP)
                 tCXLEFT = anchAllAnchors(1).x - Min(ced, CXLEFT)
                 tCXRIGHT = anchAllAnchors(anchAllAnchors.Count - 1).x + Min(ced, CXRIGHT)
                 tCYBOTTOM = anchAllAnchors(1).y - Min(ced, CYBOTTOM)
                 tCYTOP = anchAllAnchors(anchAllAnchors.Count - 1).y + Min(ced, CYTOP)
- '* Grid points for assuming elements of concrete at failure surface (top surface) to compute Avc will be located a distance of myeab apart
-                NGX = Max(RIGHTED - LEFTED, TOPEDGE - BOTEDGE) / myeab + 1   'Prepare a grid of points below the failure surface of the concrete
+ '* Grid points for assuming elements of concrete at failure surface (top surface) to compute Avc will be located a distance of gridStepX apart
+                NGX = Max(RIGHTED - LEFTED, TOPEDGE - BOTEDGE) / gridStepX + 1   'Prepare a grid of points below the failure surface of the concrete
                 ReDim GD2(NGX, NGX, 1)
                 Avcpx = 0
                 For ka As Integer = 1 To anchAllAnchors.Count - 1
                     If anchAllAnchors(ka).V_x > 0 Then  ' Searching for Avc
                         I = 1
                         j = 1 ' Starting point at 1,1, meaning flat starting point on failure surface on top surface of X,Y area of concrete pryout strength.
-                        For x = LEFTED To RIGHTED - myeab / 2 Step myeab
-                            For Y = BOTEDGE To TOPEDGE - myeag / 2 Step myeag
+                        For x = LEFTED To RIGHTED - gridStepX / 2 Step gridStepX
+                            For Y = BOTEDGE To TOPEDGE - gridStepY / 2 Step gridStepY
                                 ' GD2 marks each cell once it has been counted. Where the squares
                                 ' of neighbouring anchors overlap, the cells are not counted
                                 ' twice, so Avcpx is the area of the union. Example: one anchor
-                                ' with temp1 = 4 and no edge nearby gives a 12 x 12 square, which
+                                ' with hef = 4 and no edge nearby gives a 12 x 12 square, which
                                 ' is 3600 cells of 0.04, that is 144 sq in. That equals VCOX = 9 x
                                 ' 16, so the area ratio is 1.
                                 If GD2(I - 1, j - 1, 0) <> 1 Then
-                                    If x + myeab / 2 <= anchAllAnchors(ka).x + 1.5 * temp1 And x + myeab / 2 > anchAllAnchors(ka).x - 1.5 * temp1 Then
-                                        If Y + myeag / 2 <= anchAllAnchors(ka).y + 1.5 * temp1 And Y + myeag / 2 > anchAllAnchors(ka).y - 1.5 * temp1 Then
-                                            Avcpx = Avcpx + myeab * myeag
+                                    If x + gridStepX / 2 <= anchAllAnchors(ka).x + 1.5 * hef And x + gridStepX / 2 > anchAllAnchors(ka).x - 1.5 * hef Then
+                                        If Y + gridStepY / 2 <= anchAllAnchors(ka).y + 1.5 * hef And Y + gridStepY / 2 > anchAllAnchors(ka).y - 1.5 * hef Then
+                                            Avcpx = Avcpx + gridStepX * gridStepY
                                             GD2(I - 1, j - 1, 0) = 1
                                         End If
                                     End If
@@ -431,19 +431,19 @@ Public Module Pry
                 ' The bond area is searched only when indexb is 4. Each loaded anchor claims a
                 ' square of side 2·ced, using the same once-only marking as above.
                 If indexb = 4 Then
-                    NGX = Max(tCXRIGHT - tCXLEFT, tCYTOP - tCYBOTTOM) / myeab + 1   'Prepare a grid of points below the failure surface of the concrete
+                    NGX = Max(tCXRIGHT - tCXLEFT, tCYTOP - tCYBOTTOM) / gridStepX + 1   'Prepare a grid of points below the failure surface of the concrete
                     ReDim GD2(NGX, NGX, 1)
                     Avcbx = 0
                     For ka As Integer = 1 To anchAllAnchors.Count - 1
                         If anchAllAnchors(ka).V_x > 0 Then  ' Searching for Avc
                             I = 1
                             j = 1 ' Starting point at 1,1, meaning flat starting point on failure surface on top surface of X,Y area of concrete pryout strength.
-                            For x = tCXLEFT To tCXRIGHT - myeab / 2 Step myeab
-                                For Y = tCYBOTTOM To tCYTOP - myeag / 2 Step myeag
+                            For x = tCXLEFT To tCXRIGHT - gridStepX / 2 Step gridStepX
+                                For Y = tCYBOTTOM To tCYTOP - gridStepY / 2 Step gridStepY
                                     If GD2(I - 1, j - 1, 0) <> 1 Then
-                                        If x + myeab / 2 <= anchAllAnchors(ka).x + ced And x + myeab / 2 > anchAllAnchors(ka).x - ced Then
-                                            If Y + myeag / 2 <= anchAllAnchors(ka).y + ced And Y + myeag / 2 > anchAllAnchors(ka).y - ced Then
-                                                Avcbx = Avcbx + myeab * myeag
+                                        If x + gridStepX / 2 <= anchAllAnchors(ka).x + ced And x + gridStepX / 2 > anchAllAnchors(ka).x - ced Then
+                                            If Y + gridStepY / 2 <= anchAllAnchors(ka).y + ced And Y + gridStepY / 2 > anchAllAnchors(ka).y - ced Then
+                                                Avcbx = Avcbx + gridStepX * gridStepY
                                                 GD2(I - 1, j - 1, 0) = 1
                                             End If
                                         End If
@@ -496,36 +496,36 @@ Public Module Pry
                 Array.Sort(diams)
                 MINED = diams(1)
                 If diams(4) / 1.5 < H Then
-                    temp1 = Max(diams(4) / 1.5, SMAX / 3)
+                    hef = Max(diams(4) / 1.5, SMAX / 3)
                 Else
                     If diams(3) / 1.5 < H Then
-                        temp1 = Max(diams(3) / 1.5, SMAX / 3)
+                        hef = Max(diams(3) / 1.5, SMAX / 3)
                     Else
-                        temp1 = H
+                        hef = H
                     End If
                 End If
-                LEFTED = anchAllAnchors(1).x - Min(1.5 * temp1, CXLEFT) ' Extent of anchor-bank to the left of extreme left anchor
-                RIGHTED = anchAllAnchors(anchAllAnchors.Count - 1).x + Min(1.5 * temp1, CXRIGHT)
-                BOTEDGE = anchAllAnchors(1).y - Min(1.5 * temp1, CYBOTTOM)
-                TOPEDGE = anchAllAnchors(anchAllAnchors.Count - 1).y + Min(1.5 * temp1, CYTOP)
+                LEFTED = anchAllAnchors(1).x - Min(1.5 * hef, CXLEFT) ' Extent of anchor-bank to the left of extreme left anchor
+                RIGHTED = anchAllAnchors(anchAllAnchors.Count - 1).x + Min(1.5 * hef, CXRIGHT)
+                BOTEDGE = anchAllAnchors(1).y - Min(1.5 * hef, CYBOTTOM)
+                TOPEDGE = anchAllAnchors(anchAllAnchors.Count - 1).y + Min(1.5 * hef, CYTOP)
                 tCXLEFT = anchAllAnchors(1).x - Min(ced, CXLEFT)
                 tCXRIGHT = anchAllAnchors(anchAllAnchors.Count - 1).x + Min(ced, CXRIGHT)
                 tCYBOTTOM = anchAllAnchors(1).y - Min(ced, CYBOTTOM)
                 tCYTOP = anchAllAnchors(anchAllAnchors.Count - 1).y + Min(ced, CYTOP)
 
-                NGX = Max(RIGHTED - LEFTED, TOPEDGE - BOTEDGE) / myeab + 1   'Prepare a grid of points below the failure surface of the concrete
+                NGX = Max(RIGHTED - LEFTED, TOPEDGE - BOTEDGE) / gridStepX + 1   'Prepare a grid of points below the failure surface of the concrete
                 ReDim GD2(NGX, NGX, 1)
                 Avcpy = 0
                 For ka As Integer = 1 To anchAllAnchors.Count - 1
                     If anchAllAnchors(ka).V_y > 0 Then  ' Searching for Avc
                         I = 1
                         j = 1 ' Starting point at 1,1, meaning flat starting point on failure surface on top surface of X,Y area of concrete pryout strength.
-                        For x = LEFTED To RIGHTED - myeab / 2 Step myeab
-                            For Y = BOTEDGE To TOPEDGE - myeag / 2 Step myeag
+                        For x = LEFTED To RIGHTED - gridStepX / 2 Step gridStepX
+                            For Y = BOTEDGE To TOPEDGE - gridStepY / 2 Step gridStepY
                                 If GD2(I - 1, j - 1, 0) <> 1 Then
-                                    If x + myeab / 2 <= anchAllAnchors(ka).x + 1.5 * temp1 And x + myeab / 2 > anchAllAnchors(ka).x - 1.5 * temp1 Then
-                                        If Y + myeag / 2 <= anchAllAnchors(ka).y + 1.5 * temp1 And Y + myeag / 2 > anchAllAnchors(ka).y - 1.5 * temp1 Then
-                                            Avcpy = Avcpy + myeab * myeag
+                                    If x + gridStepX / 2 <= anchAllAnchors(ka).x + 1.5 * hef And x + gridStepX / 2 > anchAllAnchors(ka).x - 1.5 * hef Then
+                                        If Y + gridStepY / 2 <= anchAllAnchors(ka).y + 1.5 * hef And Y + gridStepY / 2 > anchAllAnchors(ka).y - 1.5 * hef Then
+                                            Avcpy = Avcpy + gridStepX * gridStepY
                                             GD2(I - 1, j - 1, 0) = 1
                                         End If
                                     End If
@@ -539,19 +539,19 @@ Public Module Pry
                 Next
 
                 If indexb = 4 Then
-                    NGX = Max(tCXRIGHT - tCXLEFT, tCYTOP - tCYBOTTOM) / myeab + 1   'Prepare a grid of points below the failure surface of the concrete
+                    NGX = Max(tCXRIGHT - tCXLEFT, tCYTOP - tCYBOTTOM) / gridStepX + 1   'Prepare a grid of points below the failure surface of the concrete
                     ReDim GD2(NGX, NGX, 1)
                     Avcby = 0
                     For ka As Integer = 1 To anchAllAnchors.Count - 1
                         If anchAllAnchors(ka).V_y > 0 Then  ' Searching for Avc
                             I = 1
                             j = 1 ' Starting point at 1,1, meaning flat starting point on failure surface on top surface of X,Y area of concrete pryout strength.
-                            For x = tCXLEFT To tCXRIGHT - myeab / 2 Step myeab
-                                For Y = tCYBOTTOM To tCYTOP - myeag / 2 Step myeag
+                            For x = tCXLEFT To tCXRIGHT - gridStepX / 2 Step gridStepX
+                                For Y = tCYBOTTOM To tCYTOP - gridStepY / 2 Step gridStepY
                                     If GD2(I - 1, j - 1, 0) <> 1 Then
-                                        If x + myeab / 2 <= anchAllAnchors(ka).x + ced And x + myeab / 2 > anchAllAnchors(ka).x - ced Then
-                                            If Y + myeag / 2 <= anchAllAnchors(ka).y + ced And Y + myeag / 2 > anchAllAnchors(ka).y - ced Then
-                                                Avcby = Avcby + myeab * myeag
+                                        If x + gridStepX / 2 <= anchAllAnchors(ka).x + ced And x + gridStepX / 2 > anchAllAnchors(ka).x - ced Then
+                                            If Y + gridStepY / 2 <= anchAllAnchors(ka).y + ced And Y + gridStepY / 2 > anchAllAnchors(ka).y - ced Then
+                                                Avcby = Avcby + gridStepX * gridStepY
                                                 GD2(I - 1, j - 1, 0) = 1
                                             End If
                                         End If
@@ -595,25 +595,25 @@ Public Module Pry
 
             If DIRX = 1 Then
                 ' The /1000 turns pounds into kips. The 1.67 exponent applies only to headed studs
-                ' and bolts with temp1 from 11 to 25. Example of the 1.5 form: kc = 24, lamba = 1,
-                ' Fc = 4000, temp1 = 6 gives 24 x 63.25 x 14.70 / 1000 = 22.31 kips.
-                If (Form1.Combo1.Text = "Headed Stud" Or Form1.Combo1.Text = "Headed Bolt") And (temp1 >= 11 And temp1 <= 25) Then
-                    VCGX1 = 16 * lamba * Fc ^ 0.5 * temp1 ^ 1.67 / 1000
+                ' and bolts with hef from 11 to 25. Example of the 1.5 form: kc = 24, lamba = 1,
+                ' Fc = 4000, hef = 6 gives 24 x 63.25 x 14.70 / 1000 = 22.31 kips.
+                If (Form1.Combo1.Text = "Headed Stud" Or Form1.Combo1.Text = "Headed Bolt") And (hef >= 11 And hef <= 25) Then
+                    VCGX1 = 16 * lamba * Fc ^ 0.5 * hef ^ 1.67 / 1000
                 Else
-                    VCGX1 = kc * lamba * Fc ^ 0.5 * temp1 ^ 1.5 / 1000
+                    VCGX1 = kc * lamba * Fc ^ 0.5 * hef ^ 1.5 / 1000
                 End If
             Else
-                If (Form1.Combo1.Text = "Headed Stud" Or Form1.Combo1.Text = "Headed Bolt") And (temp1 >= 11 And temp1 <= 25) Then
-                    VCGY1 = 16 * lamba * Fc ^ 0.5 * temp1 ^ 1.67 / 1000
+                If (Form1.Combo1.Text = "Headed Stud" Or Form1.Combo1.Text = "Headed Bolt") And (hef >= 11 And hef <= 25) Then
+                    VCGY1 = 16 * lamba * Fc ^ 0.5 * hef ^ 1.67 / 1000
                 Else
-                    VCGY1 = kc * lamba * Fc ^ 0.5 * temp1 ^ 1.5 / 1000
+                    VCGY1 = kc * lamba * Fc ^ 0.5 * hef ^ 1.5 / 1000
                 End If
             End If
 
 
-            ' This is the full square area of side 3·temp1. Example: temp1 = 6 gives 324 sq in.
-            If DIRX = 1 Then VCOX = 9 * temp1 ^ 2
-            If DIRX = 2 Then VCOY = 9 * temp1 ^ 2
+            ' This is the full square area of side 3·hef. Example: hef = 6 gives 324 sq in.
+            If DIRX = 1 Then VCOX = 9 * hef ^ 2
+            If DIRX = 2 Then VCOY = 9 * hef ^ 2
             ' The choice between tcr and tuncr follows ComboBox2, the same setting that selects
             ' PSI8V and PSI9 below.
             tao = tcr
@@ -639,14 +639,14 @@ Public Module Pry
 
 'Anxvcx and Anxvcy are based on assumed rectangles in shear base area close to 3hef from edges (rotationally).
             If DIRX = 1 Then
-                ' Example: EX = 1.5 and temp1 = 6 give 1/(1 + 3/18) = 0.857. The Min keeps the
+                ' Example: EX = 1.5 and hef = 6 give 1/(1 + 3/18) = 0.857. The Min keeps the
                 ' factor at or below 1.
-                ANXVCX = Min(1 / (1 + 2 * Abs(EX) / (3 * temp1)), 1)
+                ANXVCX = Min(1 / (1 + 2 * Abs(EX) / (3 * hef)), 1)
                 If indexb = 4 Then   ' if breakout exists then group unity applies
                     ANXVCTX = Min(1 / (1 + Abs(EX) / ced), 1)
                 End If
             Else
-                ANXVCY = Min(1 / (1 + 2 * Abs(EY) / (3 * temp1)), 1)
+                ANXVCY = Min(1 / (1 + 2 * Abs(EY) / (3 * hef)), 1)
                 If indexb = 4 Then   ' if breakout exists then group unity applies
                     ANXVCTY = Min(1 / (1 + Abs(EY) / ced), 1)
                 End If
@@ -654,14 +654,14 @@ Public Module Pry
 
 'Find Psi6v for uncracked and edge reinforcement
             If DIRX = 1 Then
-                ' Example: MINED = 6 and temp1 = 6 give 0.7 + 0.3 x 0.667 = 0.90. At 1.5·temp1 or
+                ' Example: MINED = 6 and hef = 6 give 0.7 + 0.3 x 0.667 = 0.90. At 1.5·hef or
                 ' more, the factor is 1.
-                PSI6VX = Min(0.7 + 0.3 * (MINED / (1.5 * temp1)), 1)  'This is correct since Psi6 is either Psi6v or Psi6vx
+                PSI6VX = Min(0.7 + 0.3 * (MINED / (1.5 * hef)), 1)  'This is correct since Psi6 is either Psi6v or Psi6vx
                 If indexb = 4 Then   ' if breakout exists then group uncracked concrete and edge reinforcement unity applies
                     PSI6VTX = Min(0.7 + 0.3 * (MINED / ced), 1)  ' This is correct since this relates to single anchor (for tension concrete breakout)
                 End If
             Else
-                PSI6VY = Min(0.7 + 0.3 * (MINED / (1.5 * temp1)), 1)
+                PSI6VY = Min(0.7 + 0.3 * (MINED / (1.5 * hef)), 1)
                 If indexb = 4 Then   ' if breakout exists then group uncracked concrete and edge reinforcement unity applies
                     PSI6VTY = Min(0.7 + 0.3 * (MINED / ced), 1) 'This is correct since this relates to single anchor (for tension concrete breakout)
                 End If
@@ -683,7 +683,7 @@ Public Module Pry
             End If
 
             ' PSI9 is below 1 only for post-installed anchors with ComboBox2 "NO" and Combo5
-            ' "Option 1". Example: cac = 12, MINED = 6, temp1 = 6 give Max(6, 9)/12 = 0.75. The T
+            ' "Option 1". Example: cac = 12, MINED = 6, hef = 6 give Max(6, 9)/12 = 0.75. The T
             ' variants stay 1 from the reset above unless indexb is 4.
             If Form1.Combo1.Text = "Adhesive" Or Form1.Combo1.Text = "Undercut" Or Form1.Combo1.Text = "Expansion" Then
                 If Form1.ComboBox2.Text = "NO" And Form1.Combo5.Text = "Option 1" Then
@@ -693,7 +693,7 @@ Public Module Pry
                             PSI9VTX = 1
                         End If
                         If MINED < cac Then
-                            PSI9VX = Max(MINED, 1.5 * temp1) / cac
+                            PSI9VX = Max(MINED, 1.5 * hef) / cac
                             If indexb = 4 Then PSI9VTX = Max(MINED, ced) / cac
                         End If
                     Else
@@ -702,7 +702,7 @@ Public Module Pry
                             PSI9VTY = 1
                         End If
                         If MINED < cac Then
-                            PSI9VY = Max(MINED, 1.5 * temp1) / cac
+                            PSI9VY = Max(MINED, 1.5 * hef) / cac
                             If indexb = 4 Then PSI9VTY = Max(MINED, ced) / cac
                         End If
                     End If
