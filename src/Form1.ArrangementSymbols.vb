@@ -13,8 +13,8 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Panel16_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel16.Paint
         Dim g As Graphics = e.Graphics
-        Dim f As Font = New Font("Microsoft Sans Sarif", 10, FontStyle.Bold)
-        Dim f2 As Font = New Font("Microsoft Sans Sarif", 8, FontStyle.Bold)
+        Dim f As Font = New Font("Microsoft Sans Serif", 10, FontStyle.Bold)
+        Dim f2 As Font = New Font("Microsoft Sans Serif", 8, FontStyle.Bold)
         g.DrawString("e", f, Brushes.Black, 88 * dpiRATIO, 67 * dpiRATIO)
         ' The smaller subscript starts 10 units right of and 5 units below the base letter, so it
         ' reads as e-sub-x.

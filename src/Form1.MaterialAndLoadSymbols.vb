@@ -2,13 +2,12 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Draws the labels f'c, εc0 and εcu. Coordinates are layout units multiplied by dpiRATIO, so
-    ''' with a ratio of 1.5 the point (140, 30) lands at (210, 45).
+    ''' Draws the labels f'c, εc0 and εcu. Coordinates are layout units multiplied by dpiRATIO.
     ''' </summary>
     Private Sub Panel3_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles Panel3.Paint
 
-        Dim dbFont As New System.Drawing.Font("Microsoft Sans Sarif", 10, FontStyle.Bold)
-        Dim dbFont9 As New System.Drawing.Font("Microsoft Sans Sarif", 8, FontStyle.Bold)
+        Dim dbFont As New System.Drawing.Font("Microsoft Sans Serif", 10, FontStyle.Bold)
+        Dim dbFont9 As New System.Drawing.Font("Microsoft Sans Serif", 8, FontStyle.Bold)
         Dim syFont As New System.Drawing.Font("Symbol", 12, FontStyle.Bold)
         Dim g As System.Drawing.Graphics = e.Graphics
         ' Each subscript is drawn separately in the smaller font, shifted right of its base letter
@@ -26,8 +25,8 @@ Partial Public Class Form1
         dbFont.Dispose() : dbFont9.Dispose() : syFont.Dispose()
     End Sub
     Private Sub Panel1_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles Panel1.Paint
-        Dim dbFont As New System.Drawing.Font("Microsoft Sans Sarif", 10, FontStyle.Bold)
-        Dim dbFont9 As New System.Drawing.Font("Microsoft Sans Sarif", 8, FontStyle.Bold)
+        Dim dbFont As New System.Drawing.Font("Microsoft Sans Serif", 10, FontStyle.Bold)
+        Dim dbFont9 As New System.Drawing.Font("Microsoft Sans Serif", 8, FontStyle.Bold)
         Dim g As System.Drawing.Graphics = e.Graphics
         ' Subscripts here sit 5 units right and 7 units lower than their base letter.
         g.DrawString("f", dbFont, Brushes.Black, 325 * dpiRATIO, 33 * dpiRATIO)
@@ -38,8 +37,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Panel10_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles Panel10.Paint
-        Dim dbFont As New System.Drawing.Font("Microsoft Sans Sarif", 10, FontStyle.Bold)
-        Dim dbFont9 As New System.Drawing.Font("Microsoft Sans Sarif", 8, FontStyle.Bold)
+        Dim dbFont As New System.Drawing.Font("Microsoft Sans Serif", 10, FontStyle.Bold)
+        Dim dbFont9 As New System.Drawing.Font("Microsoft Sans Serif", 8, FontStyle.Bold)
         Dim g As System.Drawing.Graphics = e.Graphics
         ' Each load symbol is paired with a subscript 5 units lower; moving a label's row means
         ' moving both.

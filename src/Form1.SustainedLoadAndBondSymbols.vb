@@ -15,7 +15,7 @@ Partial Public Class Form1
 
         ' Positions are design-time pixels multiplied by dpiRATIO so the symbols stay beside the
         ' panel's controls at any DPI setting. Font sizes are in points and already follow the
-        ' DPI, so they are not multiplied. At a ratio of 1.5, x 98 becomes 147.
+        ' DPI, so they are not multiplied.
         g.DrawString("N", fntAth_Large, Brushes.Black, 98 * dpiRATIO, 28 * dpiRATIO)
         ' The subscript uses the smaller font, placed 5 pixels lower and just right of its letter.
         ' Move both together or the pair separates.
