@@ -34,28 +34,28 @@ Partial Public Class Form1
 
     Private Sub Text_Validating1(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox162.Validating, TextBox161.Validating, Text16.Validating, Text14.Validating, Text10.Validating, Text12.Validating, Text15.Validating, Text11.Validating, Text13.Validating
         ' A blank field is skipped; any entry below 1 is reset to 1 and focus is sent back to it.
-        If Text12.Text = "" = False Then
+        If Text12.Text <> "" Then
             If Val(Text12.Text) < 1 Then
                 MsgBox("At least 1.0 inch edge distance is required on each side!")
                 Text12.Text = 1
                 Text12.Focus()
             End If
         End If
-        If Text13.Text = "" = False Then
+        If Text13.Text <> "" Then
             If Val(Text13.Text) < 1 Then
                 MsgBox("At least 1.0 inch edge distance is required on each side!")
                 Text13.Text = 1
                 Text13.Focus()
             End If
         End If
-        If Text14.Text = "" = False Then
+        If Text14.Text <> "" Then
             If Val(Text14.Text) < 1 Then
                 MsgBox("At least 1.0 inch edge distance is required on each side!")
                 Text14.Text = 1
                 Text14.Focus()
             End If
         End If
-        If Text15.Text = "" = False Then
+        If Text15.Text <> "" Then
             If Val(Text15.Text) < 1 Then
                 MsgBox("At least 1.0 inch edge distance is required on each side!")
                 Text15.Text = 1
