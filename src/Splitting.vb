@@ -7,7 +7,7 @@ Public Class Splitting
     Dim Dr1, Dr2, Dr3, Dr4, Dr5, Dr6, spmin, altD, edge2, edge, Deff, Heff, Ha As Double
     Dim expedgemult, exp_torque As Integer
 
-    Private Sub Form7_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Splitting_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Any error in this handler, including inside the calculations, is skipped and execution
         ' continues. The affected labels then keep their prior text.
@@ -57,7 +57,7 @@ Public Class Splitting
     ''' Bound to Deactivate, not to closing, so Form1 is enabled again whenever this form loses
     ''' activation.
     ''' </summary>
-    Private Sub Form7_Unload(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
+    Private Sub Splitting_Deactivate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
         Form1.Enabled = True
     End Sub
 
@@ -65,7 +65,7 @@ Public Class Splitting
     ''' CheckedChanged fires on both the button being checked and the one being unchecked, so one
     ''' switch runs Calculate twice.
     ''' </summary>
-    Private Sub RadioButton1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option1.CheckedChanged
+    Private Sub Option1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option1.CheckedChanged
         ' The exposure panel matters only for not-torqued anchors. The torqued branch uses a fixed
         ' 6D and hides it.
         Panel1.Visible = True
@@ -73,7 +73,7 @@ Public Class Splitting
 
     End Sub
 
-    Private Sub RadioButton2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option2.CheckedChanged
+    Private Sub Option2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option2.CheckedChanged
         Panel1.Visible = False
         Calculate()
 
@@ -83,7 +83,7 @@ Public Class Splitting
     ''' A change of exposure reruns whichever calculation fits the anchor type, since the edge
     ''' limits depend on exposure.
     ''' </summary>
-    Private Sub RadioButton3_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option3.CheckedChanged
+    Private Sub Option3_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option3.CheckedChanged
         If (Form1.Combo1.Text = "Adhesive") Or (Form1.Combo1.Text = "Undercut") Or (Form1.Combo1.Text = "Expansion") Then
             Calculate_1()
         End If
@@ -93,7 +93,7 @@ Public Class Splitting
 
     End Sub
 
-    Private Sub RadioButton4_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option4.CheckedChanged
+    Private Sub Option4_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option4.CheckedChanged
         If (Form1.Combo1.Text = "Adhesive") Or (Form1.Combo1.Text = "Undercut") Or (Form1.Combo1.Text = "Expansion") Then
             Calculate_1()
         End If
@@ -102,7 +102,7 @@ Public Class Splitting
         End If
     End Sub
 
-    Private Sub RadioButton5_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option5.CheckedChanged
+    Private Sub Option5_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option5.CheckedChanged
         If (Form1.Combo1.Text = "Adhesive") Or (Form1.Combo1.Text = "Undercut") Or (Form1.Combo1.Text = "Expansion") Then
             Calculate_1()
         End If
@@ -111,7 +111,7 @@ Public Class Splitting
         End If
     End Sub
 
-    Private Sub RadioButton6_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option6.CheckedChanged
+    Private Sub Option6_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option6.CheckedChanged
         If (Form1.Combo1.Text = "Adhesive") Or (Form1.Combo1.Text = "Undercut") Or (Form1.Combo1.Text = "Expansion") Then
             Calculate_1()
         End If
@@ -121,7 +121,7 @@ Public Class Splitting
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command1.Click
+    Private Sub Command1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command1.Click
         Form1.Enabled = True
         Me.Close()
     End Sub
