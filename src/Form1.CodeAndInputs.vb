@@ -372,13 +372,5 @@ Partial Public Class Form1
         ' Opens as a modal dialog owned by this form, so the form stays blocked until it closes.
         FormUpgrade.ShowDialog(Me)
     End Sub
-    Private Sub Text1_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Text1.Validating
-    End Sub
-    Private Sub Text_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Text4.Validating, Text5.Validating
-    End Sub
-    Private Sub Text_Validating2(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TextBox156.Validating, TextBox155.Validating, TextBox154.Validating, TextBox153.Validating, TextBox152.Validating, TextBox151.Validating
-    End Sub
-    Private Sub Text_Validating1(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TextBox162.Validating, TextBox161.Validating, Text16.Validating, Text14.Validating, Text10.Validating, Text12.Validating, Text15.Validating, Text11.Validating, Text13.Validating
-    End Sub
 #End Region
 End Class

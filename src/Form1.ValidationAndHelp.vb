@@ -20,7 +20,7 @@ Partial Public Class Form1
         indexchange = 1
     End Sub
 
-    Private Sub Text_Validating(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text4.Validating, Text5.Validating
+    Private Sub Embedment_Validating(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text4.Validating, Text5.Validating
         ' Only checked once both fields hold positive values, so a blank field never triggers the
         ' message; Text4 may equal Text5 but not exceed it.
         If Val(Text4.Text) > 0 And Val(Text5.Text) > 0 Then
@@ -32,7 +32,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Text_Validating1(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox162.Validating, TextBox161.Validating, Text16.Validating, Text14.Validating, Text10.Validating, Text12.Validating, Text15.Validating, Text11.Validating, Text13.Validating
+    Private Sub Arrangement_Validating(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox162.Validating, TextBox161.Validating, Text16.Validating, Text14.Validating, Text10.Validating, Text12.Validating, Text15.Validating, Text11.Validating, Text13.Validating
         ' A blank field is skipped; any entry below 1 is reset to 1 and focus is sent back to it.
         If Text12.Text <> "" Then
             If Val(Text12.Text) < 1 Then
@@ -117,7 +117,7 @@ Partial Public Class Form1
         ' Redraw happens only after every check above has passed or corrected its field.
         initial_image()
     End Sub
-    Private Sub Text_Validating2(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox156.Validating, TextBox155.Validating, TextBox154.Validating, TextBox153.Validating, TextBox152.Validating, TextBox151.Validating
+    Private Sub BasePlate_Validating(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox156.Validating, TextBox155.Validating, TextBox154.Validating, TextBox153.Validating, TextBox152.Validating, TextBox151.Validating
         If ((Val(Text9.Text) = 1 And Val(Text10.Text) = 0) Or (Val(Text9.Text) > 1 And Val(Text10.Text) > 0)) And Val(Text12.Text) > 0 And Val(Text13.Text) > 0 Then
             If Val(TextBox151.Text) > 0 Then
                 ' The plate must be at least 1 in wider than the anchor span; 3 anchors at 6 in
