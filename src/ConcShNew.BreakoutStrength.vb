@@ -200,8 +200,4 @@ Partial Module ConcShNew
         ' The governing value is the least of the perpendicular case and the two parallel cases.
         If Vcbmin = 0 Then Vcbmin = Min(VcbgF1, Min(VcbgF21, VcbgF22))
     End Sub
-#Region "PROTECTED VARIABLES ..............................................................................................."
-
-#End Region
-
 End Module
