@@ -7,7 +7,7 @@ Public Module Ductility
     Private doc As New PdfSharp.Pdf.PdfDocument
     ''' <summary>
     ''' Pre-11 format. It prints three options for each enabled direction: tension, shear in x,
-    ''' shear in y. Inside the sub, doc means the parameter, not the module field of the same name.
+    ''' shear in y.
     ''' </summary>
     Public Sub Check_Ductility(ByRef doc)
         If iftension = True Then

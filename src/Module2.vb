@@ -1,7 +1,4 @@
 Module Module2
-    ''' <summary>
-    ''' Inside SteelTension, the ByRef parameter doc hides this field.
-    ''' </summary>
     Dim doc As New PdfSharp.Pdf.PdfDocument
     Dim simpdoc As New PdfSharp.Pdf.PdfDocument
     Public Sub SteelTension(ByRef doc)

@@ -5,10 +5,6 @@ Imports PdfSharp.Drawing
 Imports PdfSharp.Fonts
 
 Public Module Pry
-    ''' <summary>
-    ''' Inside Pryout the parameter doc hides this field, so the detailed lines go to the caller's
-    ''' document. The summary lines go to simpdoc.
-    ''' </summary>
     Dim doc As New PdfDocument
     Dim simpdoc As New PdfDocument
     Public Sub Pryout(ByRef doc As Object)

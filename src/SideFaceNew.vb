@@ -4,10 +4,6 @@ Imports PdfSharp.Drawing
 Imports Microsoft.Win32
 Public Module SideFaceNew
 
-    ''' <summary>
-    ''' sidefaceBNew takes its own doc parameter, which hides this field inside that method. simpdoc
-    ''' is written to directly.
-    ''' </summary>
     Private doc As New PdfSharp.Pdf.PdfDocument
     Private simpdoc As New PdfSharp.Pdf.PdfDocument
 
@@ -40,8 +36,8 @@ Public Module SideFaceNew
     Private CrACTBOLTcnt1 As Integer, CrACTBOLTcnt2 As Integer, CrLine As Integer, CrLine1 As Integer, CrLine2 As Integer, CrEdge As String
 
     ''' <summary>
-    ''' Writes the side-face blowout check to the detailed sheet (doc) and the summary sheet
-    ''' (simpdoc), and leaves the governing design strength in Tsb. A single anchor in tension uses
+    ''' Writes the side-face blowout check to the detailed sheet (doc) and the summary sheet, and
+    ''' leaves the governing design strength in Tsb. A single anchor in tension uses
     ''' the minimum edge distances directly. Otherwise each of the X and Y directions is checked
     ''' edge by edge, and the smaller formation strength governs.
     ''' </summary>

@@ -2,10 +2,8 @@ Module SteelSh
     Dim doc As New PdfSharp.Pdf.PdfDocument
     Dim simpdoc As New PdfSharp.Pdf.PdfDocument
     ''' <summary>
-    ''' Writes section 6 into the detailed report (the doc argument) and the summary report
-    ''' (simpdoc), and leaves the group design steel shear strengths, in kips, in Vsax and Vsay.
-    ''' Within this Sub the doc parameter shadows the module-level doc field, so the detailed text
-    ''' goes to the caller's document.
+    ''' Writes section 6 into the detailed report (the doc argument) and the simple report, and
+    ''' leaves the group design steel shear strengths, in kips, in Vsax and Vsay.
     ''' </summary>
     Sub SteelShear(ByRef doc)
         ' Design strength of a single anchor in kips. It keeps the VB default of 0 when indexb is

@@ -1,13 +1,9 @@
 Public Module Strength
     Dim doc As New PdfSharp.Pdf.PdfDocument
-    ''' <summary>
-    ''' simpdoc lives at module level, so every call appends to the same simplified report.
-    ''' </summary>
     Dim simpdoc As New PdfSharp.Pdf.PdfDocument
     ''' <summary>
-    ''' Writes the strength summary into two reports: the detailed one passed in as doc and the
-    ''' module-level simplified one. The parameter shadows the module field doc, so detailed output
-    ''' in this sub goes to the caller's document.
+    ''' Writes the strength summary into the detailed report passed in as doc and into the simple
+    ''' report.
     ''' </summary>
     Public Sub Check_Strength(ByRef doc)
         Dim dblTensionX As Single

@@ -4,8 +4,7 @@ Module Tensionpullout
 
     ''' <summary>
     ''' Tpn is left in kips: a single-anchor strength for hooks with e_h &lt; 3d (-10) or a missing
-    ''' N_p (0), otherwise the whole-group strength. The summary lines go to this module's simpdoc,
-    ''' and the parameter doc hides the module-level doc.
+    ''' N_p (0), otherwise the whole-group strength.
     ''' </summary>
     Sub Tpullout(ByRef doc As Object)
 
