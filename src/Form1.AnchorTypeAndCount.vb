@@ -328,7 +328,7 @@ Partial Public Class Form1
                 TextBox154.Text = ""
                 TextBox155.Text = ""
                 TextBox156.Text = ""
-            ElseIf ComboBox51.Text = "Perimeter" And Val(Text1.Text) <> Val(Text8.Text) * Val(Text9.Text) - Max(0, Val(Text8.Text) - 2) * Max(0, Val(Text9.Text) - 2) Then
+            ElseIf ComboBox51.Text = "Perimeter" And Val(Text1.Text) <> PerimeterAnchorCount(Val(Text8.Text), Val(Text9.Text)) Then
                 Text8.Text = ""
                 Text9.Text = ""
                 Text10.Text = ""

@@ -231,9 +231,7 @@ Partial Public Class Form1
             Exit Sub
         End If
 
-        ' Perimeter count is the full grid less the interior grid. For example, 3 rows x 4 columns
-        ' give 12 - 1 x 2 = 10 anchors; one row or column has no interior.
-        If arrtype = "Perimeter" And (NROW * NCOL - Math.Max(0, NROW - 2) * Math.Max(0, NCOL - 2)) <> N Then
+        If arrtype = "Perimeter" And PerimeterAnchorCount(NROW, NCOL) <> N Then
             MsgBox("Wrong number of row/column specified!")
             Exit Sub
         End If

@@ -543,6 +543,14 @@ Module PublicFunctions
     End Sub
 
     ''' <summary>
+    ''' Anchors in a perimeter arrangement: the full grid less the interior grid. One row or one
+    ''' column has no interior.
+    ''' </summary>
+    Function PerimeterAnchorCount(ByVal rows As Double, ByVal columns As Double) As Double
+        Return rows * columns - Math.Max(0, rows - 2) * Math.Max(0, columns - 2)
+    End Function
+
+    ''' <summary>
     ''' Opens a file or address with the desktop's program for it. Where shell-execute fails, as
     ''' under Mono, the target is handed to xdg-open.
     ''' </summary>
